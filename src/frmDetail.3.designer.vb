@@ -1,0 +1,56 @@
+Partial Class frmDetail
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PnlAll As System.Windows.Forms.Panel
+    Friend WithEvents tsBtnPreview As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbtnSaveAs As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnPageSetup As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtbPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnprint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents rtbDoc As ExtendedRichTextBox.RichTextBoxPrintCtrl
+    Friend WithEvents KommunikationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NeuerEintragToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EintragLöschenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxMenuKommAuspraegung As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents NeueAusprägungToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AusprägungLöschenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents UmbenennenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxMenuKommunikation As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents NeuerEintragToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EintragLöschenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UmbenennenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents ThemaPerson1 As ThemaPerson.ThemaPerson
+    Friend WithEvents C1Journal As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents ShuEditorEntwicklung As RTFEditor.SHURTFEditor
+    Friend WithEvents PnlSHUEditor As System.Windows.Forms.Panel
+    Friend WithEvents Entwicklungsdokumente As ThemenDokumente.Dokumente
+    Friend WithEvents clbNebenkategorien As System.Windows.Forms.CheckedListBox
+    Friend WithEvents lblNebenkategorie As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbtnKommunkationNeu As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnKommunikationDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnKategorieauswahl As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents ToolStrip3 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbtnNewPendenz As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbtnDeletePendenz As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StatusToolStripComboBox As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents tsbtnPrintPendenz As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton7 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents C1Pendenzen As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
+    Friend WithEvents txtIssueBemerkung As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents cbboxissueveraenderung As System.Windows.Forms.ComboBox
+    Friend WithEvents lblRelevanzVeraenderung As System.Windows.Forms.Label
+    Friend WithEvents cbboxRelevanzQUAVAREL As System.Windows.Forms.ComboBox
+    Friend WithEvents lblRelevanzQUAVAREL As System.Windows.Forms.Label
+    Friend WithEvents cbissue As System.Windows.Forms.CheckBox
+    Friend WithEvents lblIssue As System.Windows.Forms.Label
+    Friend WithEvents PendenzenContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+End Class
