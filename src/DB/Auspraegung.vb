@@ -62,7 +62,7 @@ Public Class Auspraegung
     Public Function Save_Data() As Integer
         Me.cpMainConnectionProvider = conn
         ' Saving always restamps the editor and change time.
-        Me.iMutierer = clsmitarbeiter.iMitarbeiternr
+        Me.iMutierer = Globals.clsmitarbeiter.iMitarbeiternr
         Me.daMutiert_am = Now
         conn.OpenConnection()
         Update()
@@ -88,7 +88,7 @@ Public Class Auspraegung
         Me.iKommunikationAuspraegungNr = neunr
         Me.daErstellt_am = Now
         Me.daMutiert_am = Now
-        Me.iMutierer = clsmitarbeiter.iMitarbeiternr
+        Me.iMutierer = Globals.clsmitarbeiter.iMitarbeiternr
         conn.OpenConnection()
         Insert()
         conn.CloseConnection(True)
@@ -108,7 +108,7 @@ Public Class Auspraegung
         Me.cpMainConnectionProvider = conn
         Me.bAktiv = False
         Me.daMutiert_am = Now
-        Me.iMutierer = clsmitarbeiter.iMitarbeiternr
+        Me.iMutierer = Globals.clsmitarbeiter.iMitarbeiternr
         conn.OpenConnection()
         Update()
         conn.CloseConnection(True)
@@ -150,7 +150,7 @@ Public Class Auspraegung
         Me.bAktiv = True
         Me.daErstellt_am = Now
         Me.daMutiert_am = Now
-        Me.iMutierer = clsmitarbeiter.iMitarbeiternr
+        Me.iMutierer = Globals.clsmitarbeiter.iMitarbeiternr
         cpMainConnectionProvider = conn
         conn.OpenConnection()
         Insert()

@@ -59,7 +59,7 @@ Public Class Kommunikation
     Public Function Save_Data() As Integer
         Me.cpMainConnectionProvider = conn
         ' Each save stamps the current employee and time, replacing the previous editor.
-        Me.iMutierer = clsmitarbeiter.iMitarbeiternr
+        Me.iMutierer = Globals.clsmitarbeiter.iMitarbeiternr
         Me.daMutiert_am = Now
         conn.OpenConnection()
         Update()
@@ -87,7 +87,7 @@ Public Class Kommunikation
         Me.iKommunikationNr = neunr
         Me.daErstellt_am = Now
         Me.daMutiert_am = Now
-        Me.iMutierer = clsmitarbeiter.iMitarbeiternr
+        Me.iMutierer = Globals.clsmitarbeiter.iMitarbeiternr
         conn.OpenConnection()
         Insert()
         conn.CloseConnection(True)
@@ -106,7 +106,7 @@ Public Class Kommunikation
         Me.cpMainConnectionProvider = conn
         Me.bAktiv = False
         Me.daMutiert_am = Now
-        Me.iMutierer = clsmitarbeiter.iMitarbeiternr
+        Me.iMutierer = Globals.clsmitarbeiter.iMitarbeiternr
         conn.OpenConnection()
         Update()
         conn.CloseConnection(True)
@@ -146,7 +146,7 @@ Public Class Kommunikation
         Me.bAktiv = True
         Me.daErstellt_am = Now
         Me.daMutiert_am = Now
-        Me.iMutierer = clsmitarbeiter.iMitarbeiternr
+        Me.iMutierer = Globals.clsmitarbeiter.iMitarbeiternr
         cpMainConnectionProvider = conn
         conn.OpenConnection()
         Insert()

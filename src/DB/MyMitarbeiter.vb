@@ -13,5 +13,27 @@ Public Class MyMitarbeiter
         Return Identitaet.Substring(Identitaet.IndexOf("\") + 1)
     End Function
 
+    ''' <summary>
+    ''' Looks the employee up by Tgnummer, the user name without its domain (or the name given),
+    ''' and fills the fields. False when no active employee has that Tgnummer.
+    ''' </summary>
+    Public Function Anmelden(Optional ByVal sUsername As String = "") As Boolean
+        If sUsername = "" Then sUsername = Get_Username()
+        Dim scmCommand As New SqlClient.SqlCommand("dbo.[pr_Mitarbeiter_SelectByTgnummer]", m_scoMainConnection)
+        scmCommand.CommandType = CommandType.StoredProcedure
+        scmCommand.Parameters.Add("@sTgnummer", SqlDbType.VarChar, 255).Value = sUsername
+        Dim dtReturn As New DataTable("Mitarbeiter")
+        Dim sdaSqlDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)
+        Try
+            sdaSqlDataAdapter.Fill(dtReturn)
+        Finally
+            scmCommand.Dispose()
+            sdaSqlDataAdapter.Dispose()
+        End Try
+        If dtReturn.Rows.Count = 0 Then Return False
+        Fill_Fields(dtReturn.Rows(0))
+        Return True
+    End Function
+
 End Class
 End Namespace
