@@ -243,6 +243,13 @@ Partial Public Class frmDetail
         End With
     End Sub
 
+    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
+        ' The tasks as shown go to a new file in the temp path, which is then opened.
+        Dim path As String = clsapplication.sTmp_filepath.Value & "" & IO.Path.GetRandomFileName & ".xlsx"
+        C1Pendenzen.ExportTo(path)
+        Process.Start(path)
+    End Sub
+
 
 
     Private Sub evh_Pendenz_Closed() Handles evh.Pendenz_Closed
