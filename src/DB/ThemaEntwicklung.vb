@@ -81,9 +81,9 @@ Namespace DB
 			End If
 			Dim ckey_tab As New clsMyKey_Tabelle
 			ckey_tab.cpMainConnectionProvider = Globals.conn
-			' The new number comes from the "Thema" key sequence, while Add_New draws from
-			' "ThemaEntwicklung".
-			Key = ckey_tab.get_dbkey("Thema")
+			' The new number comes from the "ThemaEntwicklung" key sequence, like Add_New's; the
+			' "Thema" sequence used before gave numbers that Add_New handed out again.
+			Key = ckey_tab.get_dbkey("ThemaEntwicklung")
 			ckey_tab.Dispose()
 			Me.cpMainConnectionProvider = Globals.conn
 
