@@ -1,4 +1,5 @@
 Imports System.Configuration
+Imports System.Data.SqlClient
 Imports System.IO
 
 ''' <summary>
@@ -21,7 +22,8 @@ Module Start
     ''' <summary>
     ''' Sets Globals.sConnectionString from the config file and makes the employee whose Tgnummer
     ''' is the user name (or sUsername) Globals.clsmitarbeiter; False for an unknown user. Then
-    ''' loads Globals.clsapplication and creates its temp folder if missing.
+    ''' loads Globals.clsapplication and creates its temp folder if missing, and the employee's
+    ''' rights and the grid column titles.
     ''' </summary>
     Function Anmelden(Optional ByVal sUsername As String = "") As Boolean
         Globals.sConnectionString = ConfigurationManager.ConnectionStrings("Themenmanagement").ConnectionString
@@ -34,6 +36,18 @@ Module Start
         Globals.clsapplication.iApplikationnr = 1
         Globals.clsapplication.SelectOne()
         Directory.CreateDirectory(Globals.clsapplication.sTmp_filepath.Value)
+
+        ' The rights of the employee's roles (Utils.MySecurity) and the grid column titles
+        ' (Utils.Tabellenspalte).
+        Dim da As New SqlDataAdapter("dbo.[sp_get_security]", Globals.sConnectionString)
+        da.SelectCommand.CommandType = CommandType.StoredProcedure
+        da.SelectCommand.Parameters.Add("@Mitarbeiternr", SqlDbType.Int).Value = m.iMitarbeiternr.Value
+        Globals.SecurityDaten.Tables.Clear()
+        da.Fill(Globals.SecurityDaten, "Security")
+        da = New SqlDataAdapter("dbo.[sp_get_spalten]", Globals.sConnectionString)
+        da.SelectCommand.CommandType = CommandType.StoredProcedure
+        Globals.Spaltendaten = New DataTable("Spalten")
+        da.Fill(Globals.Spaltendaten)
         Return True
     End Function
 End Module
@@ -45,6 +59,7 @@ Public Class frmMain
     Inherits Form
 
     Friend WithEvents MenuStrip1 As New MenuStrip
+    Friend WithEvents mnuKernbotschaften As New ToolStripMenuItem("Kernbotschaften")
 
     Public Sub New()
         Me.IsMdiContainer = True
@@ -52,5 +67,12 @@ Public Class frmMain
         Me.WindowState = FormWindowState.Maximized
         Me.MainMenuStrip = MenuStrip1
         Me.Controls.Add(MenuStrip1)
+        MenuStrip1.Items.Add(mnuKernbotschaften)
+    End Sub
+
+    Private Sub mnuKernbotschaften_Click(sender As Object, e As EventArgs) Handles mnuKernbotschaften.Click
+        Dim frm As New frmKB_Presentation
+        frm.MdiParent = Me
+        frm.Show()
     End Sub
 End Class

@@ -7,9 +7,42 @@
 Public Module TestDb
     Private angemeldet As Boolean
 
+    ''' <summary>
+    ''' The file in which the xdg-open of the tests notes each file the program asks it to open.
+    ''' </summary>
+    Public Geoeffnet As String
+
     Public Sub Anmelden()
         If angemeldet Then Exit Sub
+        Oeffner_Umleiten()
         Assert.True(Start.Anmelden("root"))
         angemeldet = True
     End Sub
+
+    ''' <summary>
+    ''' Puts an xdg-open first in PATH that only notes the files it is given, so no test starts a
+    ''' real program.
+    ''' </summary>
+    Private Sub Oeffner_Umleiten()
+        Dim bin = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        Geoeffnet = IO.Path.Combine(bin, "geoeffnet")
+        IO.File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Geoeffnet & """" & vbLf)
+        Process.Start("chmod", "+x " & bin & "/xdg-open").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
+    ''' <summary>
+    ''' The last file handed to xdg-open since the last call, waiting a moment for the opener.
+    ''' </summary>
+    Public Function Zuletzt_Geoeffnet() As String
+        For i = 1 To 50
+            If IO.File.Exists(Geoeffnet) Then
+                Dim zeilen = IO.File.ReadAllLines(Geoeffnet)
+                IO.File.Delete(Geoeffnet)
+                Return zeilen.Last()
+            End If
+            Threading.Thread.Sleep(100)
+        Next
+        Return Nothing
+    End Function
 End Module
