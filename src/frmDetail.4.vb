@@ -247,7 +247,7 @@ Partial Public Class frmDetail
         ' The tasks as shown go to a new file in the temp path, which is then opened.
         Dim path As String = clsapplication.sTmp_filepath.Value & "" & IO.Path.GetRandomFileName & ".xlsx"
         C1Pendenzen.ExportTo(path)
-        Process.Start(path)
+        Datei_Oeffnen(path)
     End Sub
 
 
