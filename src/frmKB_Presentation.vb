@@ -751,7 +751,7 @@ Public Class frmKB_Presentation
 
 
         ' A random file name in the temp path gives each export its own file.
-        path = clsapplication.sTmp_filepath & "\" & IO.Path.GetRandomFileName & ".xlsx"
+        path = clsapplication.sTmp_filepath.Value & "\" & IO.Path.GetRandomFileName & ".xlsx"
         C1Truedbgrid1.ExportTo(path)
         If Show_Absender = True Then
             ' This grouping must match the columns format_grid groups by for the same
@@ -767,7 +767,7 @@ Public Class frmKB_Presentation
         C1Truedbgrid1.DataView = C1.Win.C1TrueDBGrid.DataViewEnum.GroupBy
         C1Truedbgrid1.ExpandGroupRow(-1, True)
         C1Truedbgrid1.EndInit()
-        Process.Start(path)
+        Datei_Oeffnen(path)
 
     End Sub
 

@@ -229,6 +229,8 @@ Public Class frm_KBParam
 
         Rollenparameter = Rollenparameter.Substring(0, Len(Rollenparameter) - 1)
         kb.Save_Rollenparameter(RolleID, Rollenparameter)
+        ' Reloads the parameters, so picking the role again and the next save see this row.
+        kb.Get_Stammdaten()
 
 
     End Sub
