@@ -59,15 +59,24 @@ Public Class frmMain
     Inherits Form
 
     Friend WithEvents MenuStrip1 As New MenuStrip
+    Friend WithEvents mnuThemen As New ToolStripMenuItem("Themen")
     Friend WithEvents mnuKernbotschaften As New ToolStripMenuItem("Kernbotschaften")
 
     Public Sub New()
         Me.IsMdiContainer = True
         Me.Text = "Themenmanagement - " & Globals.clsmitarbeiter.sVorname.ToString & " " & Globals.clsmitarbeiter.sName.ToString
+        Me.Size = New Size(1280, 900)
         Me.WindowState = FormWindowState.Maximized
         Me.MainMenuStrip = MenuStrip1
         Me.Controls.Add(MenuStrip1)
+        MenuStrip1.Items.Add(mnuThemen)
         MenuStrip1.Items.Add(mnuKernbotschaften)
+    End Sub
+
+    Private Sub mnuThemen_Click(sender As Object, e As EventArgs) Handles mnuThemen.Click
+        Dim frm As New frmThemenübersicht
+        frm.MdiParent = Me
+        frm.Show()
     End Sub
 
     Private Sub mnuKernbotschaften_Click(sender As Object, e As EventArgs) Handles mnuKernbotschaften.Click

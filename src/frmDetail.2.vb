@@ -293,6 +293,10 @@ Partial Public Class frmDetail
             ' attached yet.
             ChangesMade(txtGueltigab, Nothing)
             ChangesMade(txtGueltigbis, Nothing)
+            ' Mono's MaskedTextBox keeps showing a text blanked inside its own TextChanged (as
+            ' ChangesMade does); setting the text again shows the blank.
+            txtGueltigab.Text = txtGueltigab.Text
+            txtGueltigbis.Text = txtGueltigbis.Text
 
             'Neue Felder
             If thema.bIssue.IsNull Then

@@ -18,6 +18,10 @@ Partial Public Class frmDetail
         ThemaPerson1.TempFilePath = clsapplication.sTmp_filepath.Value
         ThemaPerson1.ThemaNr = Aktuelles_Thema
         ThemaPerson1.Show_Toolbar = True
+        ' The documents of the development entry shown (set per entry in TreeView2_AfterSelect).
+        Entwicklungsdokumente.ConnectionString = Globals.sConnectionString
+        Entwicklungsdokumente.Mitarbeiternr = clsmitarbeiter.iMitarbeiternr.Value
+        Entwicklungsdokumente.TempFilePath = clsapplication.sTmp_filepath.Value
 
 
         'Datenfeld mit Kategoriedaten füllen

@@ -245,7 +245,7 @@ Partial Public Class frmDetail
 
     Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
         ' The tasks as shown go to a new file in the temp path, which is then opened.
-        Dim path As String = clsapplication.sTmp_filepath.Value & "" & IO.Path.GetRandomFileName & ".xlsx"
+        Dim path As String = clsapplication.sTmp_filepath.Value & "\" & IO.Path.GetRandomFileName & ".xlsx"
         C1Pendenzen.ExportTo(path)
         Datei_Oeffnen(path)
     End Sub

@@ -34,6 +34,8 @@ Public Class frmThemenübersicht
 
     End Sub
     Private Sub frmThemenübersicht_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono sizes a tool-strip text box by its text (none: width 0); this keeps the designed width.
+        tstxtsuche.TextBox.MinimumSize = New Size(100, 0)
 
         Kategorien.Load_Treeview(TreeKategorien)
         ' The shared Thema instance needs its connection before Find_Keyvalue calls Get_Themen on
