@@ -66,13 +66,9 @@ Public Class frmPendenz
     End Sub
 
     Private Sub Get_Data()
-        Dim dt As New DataTable
-        Dim da As New SqlDataAdapter("dbo.[sp_get_pendenz]", sConnectionString)
-        da.SelectCommand.CommandType = CommandType.StoredProcedure
-        da.SelectCommand.Parameters.Add("@Pendenznr", SqlDbType.Int, 4).Value = Pendenznr
-        da.Fill(dt)
-        da.Dispose()
-        Dim row As DataRow = dt.Rows(0)
+        Dim cmd As New SqlCommand("dbo.[sp_get_pendenz]")
+        cmd.Parameters.Add("@Pendenznr", SqlDbType.Int, 4).Value = Pendenznr
+        Dim row As DataRow = Ausfuehren(cmd, sConnectionString).Tables(0).Rows(0)
         txtTitel.Text = row("Titel").ToString
         txtText.Text = row("Text").ToString
         If Not IsDBNull(row("Termin")) Then dtTermin.Value = row("Termin")
@@ -81,9 +77,7 @@ Public Class frmPendenz
     End Sub
 
     Private Sub Save_Data()
-        Dim connection As New SqlConnection(sConnectionString)
-        Dim cmd As New SqlCommand("dbo.[sp_update_pendenz]", connection)
-        cmd.CommandType = CommandType.StoredProcedure
+        Dim cmd As New SqlCommand("dbo.[sp_update_pendenz]")
         cmd.Parameters.Add("@Pendenznr", SqlDbType.Int, 4).Value = Pendenznr
         cmd.Parameters.Add("@Titel", SqlDbType.VarChar, 255).Value = txtTitel.Text
         cmd.Parameters.Add("@Text", SqlDbType.VarChar, 4096).Value = txtText.Text
@@ -91,13 +85,7 @@ Public Class frmPendenz
         cmd.Parameters.Add("@Pendenzstatusnr", SqlDbType.Int, 4).Value = cbboxStatus.SelectedValue
         cmd.Parameters.Add("@Aktiv", SqlDbType.Bit).Value = cbAktiv.Checked
         cmd.Parameters.Add("@Mutierer", SqlDbType.Int, 4).Value = Globals.clsmitarbeiter.iMitarbeiternr.Value
-        Try
-            connection.Open()
-            cmd.ExecuteNonQuery()
-        Finally
-            connection.Close()
-            cmd.Dispose()
-        End Try
+        Ausfuehren(cmd, sConnectionString)
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click

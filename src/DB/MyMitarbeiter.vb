@@ -19,17 +19,9 @@ Public Class MyMitarbeiter
     ''' </summary>
     Public Function Anmelden(Optional ByVal sUsername As String = "") As Boolean
         If sUsername = "" Then sUsername = Get_Username()
-        Dim scmCommand As New SqlClient.SqlCommand("dbo.[pr_Mitarbeiter_SelectByTgnummer]", m_scoMainConnection)
-        scmCommand.CommandType = CommandType.StoredProcedure
+        Dim scmCommand As New SqlClient.SqlCommand("dbo.[pr_Mitarbeiter_SelectByTgnummer]")
         scmCommand.Parameters.Add("@sTgnummer", SqlDbType.VarChar, 255).Value = sUsername
-        Dim dtReturn As New DataTable("Mitarbeiter")
-        Dim sdaSqlDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)
-        Try
-            sdaSqlDataAdapter.Fill(dtReturn)
-        Finally
-            scmCommand.Dispose()
-            sdaSqlDataAdapter.Dispose()
-        End Try
+        Dim dtReturn As DataTable = Lesen(scmCommand, m_scoMainConnection, New DataTable("Mitarbeiter"))
         If dtReturn.Rows.Count = 0 Then Return False
         Fill_Fields(dtReturn.Rows(0))
         Return True

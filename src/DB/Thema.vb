@@ -158,19 +158,10 @@ Namespace DB
         End Function
 
         Private Function Get_Daten(ByVal sProzedur As String, ByVal sParameter As String, ByVal oWert As Object) As DataTable
-            Dim dtReturn As New DataTable("Daten")
             Me.cpMainConnectionProvider = conn
-            Dim scmCommand As New SqlCommand(sProzedur, m_scoMainConnection)
-            scmCommand.CommandType = CommandType.StoredProcedure
+            Dim scmCommand As New SqlCommand(sProzedur)
             scmCommand.Parameters.AddWithValue(sParameter, oWert)
-            Dim sdaSqlDataAdapter As New SqlDataAdapter(scmCommand)
-            Try
-                sdaSqlDataAdapter.Fill(dtReturn)
-            Finally
-                scmCommand.Dispose()
-                sdaSqlDataAdapter.Dispose()
-            End Try
-            Return dtReturn
+            Return Lesen(scmCommand, m_scoMainConnection, New DataTable("Daten"))
         End Function
     End Class
 End Namespace

@@ -13,41 +13,20 @@ Namespace DB
         Private m_sTmp_filepath As SqlString
 
         Public Overrides Function SelectOne() As DataTable
-            Dim scmCommand As New SqlCommand("dbo.[pr_Applikation_SelectOne]", m_scoMainConnection)
-            scmCommand.CommandType = CommandType.StoredProcedure
+            Dim scmCommand As New SqlCommand("pr_Applikation_SelectOne")
+            scmCommand.Parameters.Add(New SqlParameter("@iApplikationnr", SqlDbType.Int, 4, ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iApplikationnr))
             Dim dtReturn As New DataTable("Applikation")
-            Dim sdaSqlDataAdapter As New SqlDataAdapter(scmCommand)
-            Try
-                scmCommand.Parameters.Add(New SqlParameter("@iApplikationnr", SqlDbType.Int, 4, ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iApplikationnr))
-                scmCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iErrorCode))
-                If m_bMainConnectionIsCreatedLocal Then
-                    m_scoMainConnection.Open()
-                ElseIf m_cpMainConnectionProvider.bIsTransactionPending Then
-                    scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-                End If
-                sdaSqlDataAdapter.Fill(dtReturn)
-                m_iErrorCode = CType(scmCommand.Parameters("@iErrorCode").Value, SqlInt32)
-                If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
-                    Throw New Exception("Stored Procedure 'pr_Applikation_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString())
-                End If
-                If dtReturn.Rows.Count > 0 Then
-                    If dtReturn.Rows(0)("Tmp_filepath") Is DBNull.Value Then
-                        m_sTmp_filepath = SqlString.Null
-                    Else
-                        m_sTmp_filepath = CType(dtReturn.Rows(0)("Tmp_filepath"), String)
-                    End If
-                End If
-                Return dtReturn
-            Catch ex As Exception
-                Throw New Exception("clsApplication::SelectOne::Error occured.", ex)
-            Finally
-                If m_bMainConnectionIsCreatedLocal Then
-                    m_scoMainConnection.Close()
-                End If
-                scmCommand.Dispose()
-                sdaSqlDataAdapter.Dispose()
-            End Try
+            Prozedur_Ausfuehren(scmCommand, "clsApplication::SelectOne", dtReturn, AddressOf Felder_Laden)
+            Return dtReturn
         End Function
+
+        Private Sub Felder_Laden(ByVal r As DataRow)
+            If r("Tmp_filepath") Is DBNull.Value Then
+                m_sTmp_filepath = SqlString.Null
+            Else
+                m_sTmp_filepath = CType(r("Tmp_filepath"), String)
+            End If
+        End Sub
 
         Public Property iApplikationnr() As SqlInt32
             Get

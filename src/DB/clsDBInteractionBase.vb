@@ -61,6 +61,47 @@ Namespace DB
         End Function
 #End Region
 
+        ''' <summary>
+        ''' Runs the procedure named in scmCommand.CommandText with the parameters set there and
+        ''' @iErrorCode on the main connection, opening a closed one for the call only, in the
+        ''' provider's pending transaction. With dtReturn the rows are filled in and Laden gets the
+        ''' first one, if any; without, m_iRowsAffected counts the changed rows. Every error, an
+        ''' error code other than 0 included, is thrown as "sStelle::Error occured." (sStelle being
+        ''' "class::method"). Disposes scmCommand.
+        ''' </summary>
+        Protected Function Prozedur_Ausfuehren(ByVal scmCommand As SqlCommand, ByVal sStelle As String, Optional ByVal dtReturn As DataTable = Nothing, Optional ByVal Laden As Action(Of DataRow) = Nothing) As Boolean
+            Dim sProzedur As String = scmCommand.CommandText
+            scmCommand.CommandText = "dbo.[" & sProzedur & "]"
+            scmCommand.CommandType = CommandType.StoredProcedure
+            scmCommand.Connection = m_scoMainConnection
+            Dim bOeffnen As Boolean = m_scoMainConnection.State <> ConnectionState.Open
+            Try
+                scmCommand.Parameters.Add("@iErrorCode", SqlDbType.Int, 4).Direction = ParameterDirection.Output
+                If bOeffnen Then m_scoMainConnection.Open()
+                If Not m_bMainConnectionIsCreatedLocal AndAlso m_cpMainConnectionProvider.bIsTransactionPending Then
+                    scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
+                End If
+                If dtReturn Is Nothing Then
+                    m_iRowsAffected = scmCommand.ExecuteNonQuery()
+                Else
+                    Using sdaSqlDataAdapter As New SqlDataAdapter(scmCommand)
+                        sdaSqlDataAdapter.Fill(dtReturn)
+                    End Using
+                End If
+                m_iErrorCode = New SqlInt32(CInt(scmCommand.Parameters("@iErrorCode").Value))
+                If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
+                    Throw New Exception("Stored Procedure '" & sProzedur & "' reported the ErrorCode: " + m_iErrorCode.ToString())
+                End If
+                If Laden IsNot Nothing AndAlso dtReturn.Rows.Count > 0 Then Laden(dtReturn.Rows(0))
+                Return True
+            Catch ex As Exception
+                Throw New Exception(sStelle & "::Error occured.", ex)
+            Finally
+                If bOeffnen Then m_scoMainConnection.Close()
+                scmCommand.Dispose()
+            End Try
+        End Function
+
 #Region " Class Property Declarations "
         ''' <summary>
         ''' Makes the class run on the provider's connection (and its transaction) from now on.

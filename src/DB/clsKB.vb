@@ -137,46 +137,9 @@ Public Class clsKB
     ''' V_KB_Artikel1), in the column order the presentation grid hides by position.
     ''' </summary>
     Public Overrides Function SelectAll() As DataTable
-
-        Dim scmCommand As SqlClient.SqlCommand
-        scmCommand = New SqlClient.SqlCommand()
-        scmCommand.CommandText = "dbo.[pr_KB_SelectAll]"
-        scmCommand.CommandType = CommandType.StoredProcedure
-
         Dim dtReturn As DataTable = New DataTable("V_KB_Artikel1")
-
-        Dim sdaSqlDataAdapter As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(scmCommand)
-
-        'set the connection
-        scmCommand.Connection = m_scoMainConnection
-        Try
-
-            scmCommand.Parameters.Add(New SqlClient.SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iErrorCode))
-
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Open()
-            Else
-                If m_cpMainConnectionProvider.bIsTransactionPending Then
-                    scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-                End If
-            End If
-            sdaSqlDataAdapter.Fill(dtReturn)
-            m_iErrorCode = CType(scmCommand.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32)
-            If m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) = False Then
-                'error occured
-                Throw New Exception("Stored Procedure 'pr_KB_SelectAll' reported the ErrorCode: " + m_iErrorCode.ToString())
-            End If
-            Return dtReturn
-
-        Catch ex As Exception
-            Throw New Exception("clsKB::SelectAll::Error occured.", ex)
-        Finally
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Close()
-            End If
-            scmCommand.Dispose()
-            sdaSqlDataAdapter.Dispose()
-        End Try
+        Prozedur_Ausfuehren(New SqlClient.SqlCommand("pr_KB_SelectAll"), "clsKB::SelectAll", dtReturn)
+        Return dtReturn
     End Function
 End Class
 End Namespace

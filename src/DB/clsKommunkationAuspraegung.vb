@@ -34,39 +34,18 @@ Namespace DB
         ''' Runs one procedure that changes a row: with all fields or with the number only.
         ''' </summary>
         Private Function Ausfuehren(ByVal sProzedur As String, ByVal sMethode As String, ByVal bAlleFelder As Boolean) As Boolean
-            Dim scmCommand As New SqlCommand("dbo.[" & sProzedur & "]", m_scoMainConnection)
-            scmCommand.CommandType = CommandType.StoredProcedure
-            Try
-                scmCommand.Parameters.Add("@iKommunikationAuspraegungNr", SqlDbType.Int, 4).Value = m_iKommunikationAuspraegungNr
-                If bAlleFelder Then
-                    scmCommand.Parameters.Add("@iKommunikationNr", SqlDbType.Int, 4).Value = iKommunikationNr
-                    scmCommand.Parameters.Add("@sBezeichnung", SqlDbType.VarChar, 255).Value = sBezeichnung
-                    scmCommand.Parameters.Add("@sBeschreibung", SqlDbType.VarChar, 4096).Value = sBeschreibung
-                    scmCommand.Parameters.Add("@bAktiv", SqlDbType.Bit, 1).Value = bAktiv
-                    scmCommand.Parameters.Add("@daErstellt_am", SqlDbType.DateTime, 8).Value = daErstellt_am
-                    scmCommand.Parameters.Add("@daMutiert_am", SqlDbType.DateTime, 8).Value = daMutiert_am
-                    scmCommand.Parameters.Add("@iMutierer", SqlDbType.Int, 4).Value = iMutierer
-                End If
-                scmCommand.Parameters.Add("@iErrorCode", SqlDbType.Int, 4).Direction = ParameterDirection.Output
-                If m_bMainConnectionIsCreatedLocal Then
-                    m_scoMainConnection.Open()
-                ElseIf m_cpMainConnectionProvider.bIsTransactionPending Then
-                    scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-                End If
-                m_iRowsAffected = scmCommand.ExecuteNonQuery()
-                m_iErrorCode = New SqlInt32(CInt(scmCommand.Parameters("@iErrorCode").Value))
-                If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
-                    Throw New Exception("Stored Procedure '" & sProzedur & "' reported the ErrorCode: " + m_iErrorCode.ToString())
-                End If
-                Return True
-            Catch ex As Exception
-                Throw New Exception("clsKommunkationAuspraegung::" & sMethode & "::Error occured.", ex)
-            Finally
-                If m_bMainConnectionIsCreatedLocal Then
-                    m_scoMainConnection.Close()
-                End If
-                scmCommand.Dispose()
-            End Try
+            Dim scmCommand As New SqlCommand(sProzedur)
+            scmCommand.Parameters.Add("@iKommunikationAuspraegungNr", SqlDbType.Int, 4).Value = m_iKommunikationAuspraegungNr
+            If bAlleFelder Then
+                scmCommand.Parameters.Add("@iKommunikationNr", SqlDbType.Int, 4).Value = iKommunikationNr
+                scmCommand.Parameters.Add("@sBezeichnung", SqlDbType.VarChar, 255).Value = sBezeichnung
+                scmCommand.Parameters.Add("@sBeschreibung", SqlDbType.VarChar, 4096).Value = sBeschreibung
+                scmCommand.Parameters.Add("@bAktiv", SqlDbType.Bit, 1).Value = bAktiv
+                scmCommand.Parameters.Add("@daErstellt_am", SqlDbType.DateTime, 8).Value = daErstellt_am
+                scmCommand.Parameters.Add("@daMutiert_am", SqlDbType.DateTime, 8).Value = daMutiert_am
+                scmCommand.Parameters.Add("@iMutierer", SqlDbType.Int, 4).Value = iMutierer
+            End If
+            Return Prozedur_Ausfuehren(scmCommand, "clsKommunkationAuspraegung::" & sMethode)
         End Function
 
         ''' <summary>
@@ -74,45 +53,23 @@ Namespace DB
         ''' returns the table read; with no matching row the fields keep their values.
         ''' </summary>
         Public Overrides Function SelectOne() As DataTable
-            Dim scmCommand As New SqlCommand("dbo.[pr_Kommunikationauspraegung_SelectOne]", m_scoMainConnection)
-            scmCommand.CommandType = CommandType.StoredProcedure
+            Dim scmCommand As New SqlCommand("pr_Kommunikationauspraegung_SelectOne")
+            scmCommand.Parameters.Add("@iKommunikationAuspraegungNr", SqlDbType.Int, 4).Value = m_iKommunikationAuspraegungNr
             Dim dtReturn As New DataTable("Kommunikationauspraegung")
-            Dim sdaSqlDataAdapter As New SqlDataAdapter(scmCommand)
-            Try
-                scmCommand.Parameters.Add("@iKommunikationAuspraegungNr", SqlDbType.Int, 4).Value = m_iKommunikationAuspraegungNr
-                scmCommand.Parameters.Add("@iErrorCode", SqlDbType.Int, 4).Direction = ParameterDirection.Output
-                If m_bMainConnectionIsCreatedLocal Then
-                    m_scoMainConnection.Open()
-                ElseIf m_cpMainConnectionProvider.bIsTransactionPending Then
-                    scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-                End If
-                sdaSqlDataAdapter.Fill(dtReturn)
-                m_iErrorCode = New SqlInt32(CInt(scmCommand.Parameters("@iErrorCode").Value))
-                If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
-                    Throw New Exception("Stored Procedure 'pr_Kommunikationauspraegung_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString())
-                End If
-                If dtReturn.Rows.Count > 0 Then
-                    Dim r As DataRow = dtReturn.Rows(0)
-                    m_iKommunikationAuspraegungNr = CInt(r("KommunikationAuspraegungNr"))
-                    iKommunikationNr = If(r("KommunikationNr") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("KommunikationNr"))))
-                    sBezeichnung = If(r("Bezeichnung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Bezeichnung"))))
-                    sBeschreibung = If(r("Beschreibung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Beschreibung"))))
-                    bAktiv = If(r("Aktiv") Is DBNull.Value, SqlBoolean.Null, New SqlBoolean(CBool(r("Aktiv"))))
-                    daErstellt_am = If(r("Erstellt_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Erstellt_am"))))
-                    daMutiert_am = If(r("Mutiert_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Mutiert_am"))))
-                    iMutierer = If(r("Mutierer") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Mutierer"))))
-                End If
-                Return dtReturn
-            Catch ex As Exception
-                Throw New Exception("clsKommunkationAuspraegung::SelectOne::Error occured.", ex)
-            Finally
-                If m_bMainConnectionIsCreatedLocal Then
-                    m_scoMainConnection.Close()
-                End If
-                scmCommand.Dispose()
-                sdaSqlDataAdapter.Dispose()
-            End Try
+            Prozedur_Ausfuehren(scmCommand, "clsKommunkationAuspraegung::SelectOne", dtReturn, AddressOf Felder_Laden)
+            Return dtReturn
         End Function
+
+        Private Sub Felder_Laden(ByVal r As DataRow)
+            m_iKommunikationAuspraegungNr = CInt(r("KommunikationAuspraegungNr"))
+            iKommunikationNr = If(r("KommunikationNr") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("KommunikationNr"))))
+            sBezeichnung = If(r("Bezeichnung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Bezeichnung"))))
+            sBeschreibung = If(r("Beschreibung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Beschreibung"))))
+            bAktiv = If(r("Aktiv") Is DBNull.Value, SqlBoolean.Null, New SqlBoolean(CBool(r("Aktiv"))))
+            daErstellt_am = If(r("Erstellt_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Erstellt_am"))))
+            daMutiert_am = If(r("Mutiert_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Mutiert_am"))))
+            iMutierer = If(r("Mutierer") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Mutierer"))))
+        End Sub
 
         Public Property iKommunikationAuspraegungNr() As SqlInt32
             Get

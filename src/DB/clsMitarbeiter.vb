@@ -19,34 +19,11 @@ Namespace DB
         ''' table read; with no matching row the table is empty and the fields keep their values.
         ''' </summary>
         Public Overrides Function SelectOne() As DataTable
-            Dim scmCommand As New SqlCommand("dbo.[pr_Mitarbeiter_SelectOne]", m_scoMainConnection)
-            scmCommand.CommandType = CommandType.StoredProcedure
+            Dim scmCommand As New SqlCommand("pr_Mitarbeiter_SelectOne")
+            scmCommand.Parameters.Add(New SqlParameter("@iMitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iMitarbeiternr))
             Dim dtReturn As New DataTable("Mitarbeiter")
-            Dim sdaSqlDataAdapter As New SqlDataAdapter(scmCommand)
-            Try
-                scmCommand.Parameters.Add(New SqlParameter("@iMitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iMitarbeiternr))
-                scmCommand.Parameters.Add(New SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, m_iErrorCode))
-                If m_bMainConnectionIsCreatedLocal Then
-                    m_scoMainConnection.Open()
-                ElseIf m_cpMainConnectionProvider.bIsTransactionPending Then
-                    scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-                End If
-                sdaSqlDataAdapter.Fill(dtReturn)
-                m_iErrorCode = CType(scmCommand.Parameters("@iErrorCode").Value, SqlInt32)
-                If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
-                    Throw New Exception("Stored Procedure 'pr_Mitarbeiter_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString())
-                End If
-                If dtReturn.Rows.Count > 0 Then Fill_Fields(dtReturn.Rows(0))
-                Return dtReturn
-            Catch ex As Exception
-                Throw New Exception("clsMitarbeiter::SelectOne::Error occured.", ex)
-            Finally
-                If m_bMainConnectionIsCreatedLocal Then
-                    m_scoMainConnection.Close()
-                End If
-                scmCommand.Dispose()
-                sdaSqlDataAdapter.Dispose()
-            End Try
+            Prozedur_Ausfuehren(scmCommand, "clsMitarbeiter::SelectOne", dtReturn, AddressOf Fill_Fields)
+            Return dtReturn
         End Function
 
         ''' <summary>

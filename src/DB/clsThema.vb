@@ -209,46 +209,25 @@ Public Class clsThema
     ''' Runs one procedure that changes a row: with all fields or with the number only.
     ''' </summary>
     Private Function Ausfuehren(ByVal sProzedur As String, ByVal sMethode As String, ByVal bAlleFelder As Boolean) As Boolean
-        Dim scmCommand As New SqlClient.SqlCommand("dbo.[" & sProzedur & "]", m_scoMainConnection)
-        scmCommand.CommandType = CommandType.StoredProcedure
-        Try
-            scmCommand.Parameters.Add("@iThemanNr", SqlDbType.Int, 4).Value = m_iThemanNr
-            If bAlleFelder Then
-                scmCommand.Parameters.Add("@sTitel", SqlDbType.VarChar, 255).Value = m_sTitel
-                scmCommand.Parameters.Add("@iKategorieNr", SqlDbType.Int, 4).Value = m_iKategorieNr
-                scmCommand.Parameters.Add("@sBeschreibung", SqlDbType.VarChar, 4096).Value = m_sBeschreibung
-                scmCommand.Parameters.Add("@sSuchbegriffe", SqlDbType.VarChar, 255).Value = m_sSuchbegriffe
-                scmCommand.Parameters.Add("@daGueltig_ab", SqlDbType.DateTime, 8).Value = m_daGueltig_ab
-                scmCommand.Parameters.Add("@daGueltig_bis", SqlDbType.DateTime, 8).Value = m_daGueltig_bis
-                scmCommand.Parameters.Add("@bAktiv", SqlDbType.Bit, 1).Value = m_bAktiv
-                scmCommand.Parameters.Add("@daErstellt_am", SqlDbType.DateTime, 8).Value = m_daErstellt_am
-                scmCommand.Parameters.Add("@daMutiert_am", SqlDbType.DateTime, 8).Value = m_daMutiert_am
-                scmCommand.Parameters.Add("@iMutierer", SqlDbType.Int, 4).Value = m_iMutierer
-                scmCommand.Parameters.Add("@bIssue", SqlDbType.Bit, 1).Value = m_bIssue
-                scmCommand.Parameters.Add("@iIssue_Relevant_QUAVAREL", SqlDbType.Int, 4).Value = m_iIssue_Relevant_QUAVAREL
-                scmCommand.Parameters.Add("@iIssue_Relevant_Veraenderung", SqlDbType.Int, 4).Value = m_iIssue_Relevant_Veraenderung
-                scmCommand.Parameters.Add("@sIssue_Bemerkung", SqlDbType.VarChar, 4096).Value = m_sIssue_Bemerkung
-            End If
-            scmCommand.Parameters.Add("@iErrorCode", SqlDbType.Int, 4).Direction = ParameterDirection.Output
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Open()
-            ElseIf m_cpMainConnectionProvider.bIsTransactionPending Then
-                scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-            End If
-            m_iRowsAffected = scmCommand.ExecuteNonQuery()
-            m_iErrorCode = New SqlInt32(CInt(scmCommand.Parameters("@iErrorCode").Value))
-            If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
-                Throw New Exception("Stored Procedure '" & sProzedur & "' reported the ErrorCode: " + m_iErrorCode.ToString())
-            End If
-            Return True
-        Catch ex As Exception
-            Throw New Exception("clsThema::" & sMethode & "::Error occured.", ex)
-        Finally
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Close()
-            End If
-            scmCommand.Dispose()
-        End Try
+        Dim scmCommand As New SqlClient.SqlCommand(sProzedur)
+        scmCommand.Parameters.Add("@iThemanNr", SqlDbType.Int, 4).Value = m_iThemanNr
+        If bAlleFelder Then
+            scmCommand.Parameters.Add("@sTitel", SqlDbType.VarChar, 255).Value = m_sTitel
+            scmCommand.Parameters.Add("@iKategorieNr", SqlDbType.Int, 4).Value = m_iKategorieNr
+            scmCommand.Parameters.Add("@sBeschreibung", SqlDbType.VarChar, 4096).Value = m_sBeschreibung
+            scmCommand.Parameters.Add("@sSuchbegriffe", SqlDbType.VarChar, 255).Value = m_sSuchbegriffe
+            scmCommand.Parameters.Add("@daGueltig_ab", SqlDbType.DateTime, 8).Value = m_daGueltig_ab
+            scmCommand.Parameters.Add("@daGueltig_bis", SqlDbType.DateTime, 8).Value = m_daGueltig_bis
+            scmCommand.Parameters.Add("@bAktiv", SqlDbType.Bit, 1).Value = m_bAktiv
+            scmCommand.Parameters.Add("@daErstellt_am", SqlDbType.DateTime, 8).Value = m_daErstellt_am
+            scmCommand.Parameters.Add("@daMutiert_am", SqlDbType.DateTime, 8).Value = m_daMutiert_am
+            scmCommand.Parameters.Add("@iMutierer", SqlDbType.Int, 4).Value = m_iMutierer
+            scmCommand.Parameters.Add("@bIssue", SqlDbType.Bit, 1).Value = m_bIssue
+            scmCommand.Parameters.Add("@iIssue_Relevant_QUAVAREL", SqlDbType.Int, 4).Value = m_iIssue_Relevant_QUAVAREL
+            scmCommand.Parameters.Add("@iIssue_Relevant_Veraenderung", SqlDbType.Int, 4).Value = m_iIssue_Relevant_Veraenderung
+            scmCommand.Parameters.Add("@sIssue_Bemerkung", SqlDbType.VarChar, 4096).Value = m_sIssue_Bemerkung
+        End If
+        Return Prozedur_Ausfuehren(scmCommand, "clsThema::" & sMethode)
     End Function
 
     ''' <summary>
@@ -256,63 +235,39 @@ Public Class clsThema
     ''' with no matching row the fields keep their values.
     ''' </summary>
     Public Overrides Function SelectOne() As DataTable
-        Return Lesen("pr_Thema_SelectOne", "SelectOne", True)
+        Dim scmCommand As New SqlClient.SqlCommand("pr_Thema_SelectOne")
+        scmCommand.Parameters.Add("@iThemanNr", SqlDbType.Int, 4).Value = m_iThemanNr
+        Dim dtReturn As New DataTable("Thema")
+        Prozedur_Ausfuehren(scmCommand, "clsThema::SelectOne", dtReturn, AddressOf Felder_Laden)
+        Return dtReturn
     End Function
 
     ''' <summary>
     ''' Returns all topics as a table; the fields of this object are left untouched.
     ''' </summary>
     Public Overrides Function SelectAll() As DataTable
-        Return Lesen("pr_Thema_SelectAll", "SelectAll", False)
+        Dim dtReturn As New DataTable("Thema")
+        Prozedur_Ausfuehren(New SqlClient.SqlCommand("pr_Thema_SelectAll"), "clsThema::SelectAll", dtReturn)
+        Return dtReturn
     End Function
 
-    Private Function Lesen(ByVal sProzedur As String, ByVal sMethode As String, ByVal bEinzeln As Boolean) As DataTable
-        Dim scmCommand As New SqlClient.SqlCommand("dbo.[" & sProzedur & "]", m_scoMainConnection)
-        scmCommand.CommandType = CommandType.StoredProcedure
-        Dim dtReturn As New DataTable("Thema")
-        Dim sdaSqlDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)
-        Try
-            If bEinzeln Then scmCommand.Parameters.Add("@iThemanNr", SqlDbType.Int, 4).Value = m_iThemanNr
-            scmCommand.Parameters.Add("@iErrorCode", SqlDbType.Int, 4).Direction = ParameterDirection.Output
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Open()
-            ElseIf m_cpMainConnectionProvider.bIsTransactionPending Then
-                scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-            End If
-            sdaSqlDataAdapter.Fill(dtReturn)
-            m_iErrorCode = New SqlInt32(CInt(scmCommand.Parameters("@iErrorCode").Value))
-            If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
-                Throw New Exception("Stored Procedure '" & sProzedur & "' reported the ErrorCode: " + m_iErrorCode.ToString())
-            End If
-            If bEinzeln AndAlso dtReturn.Rows.Count > 0 Then
-                Dim r As DataRow = dtReturn.Rows(0)
-                m_iThemanNr = CInt(r("ThemanNr"))
-                m_sTitel = If(r("Titel") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Titel"))))
-                m_iKategorieNr = If(r("KategorieNr") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("KategorieNr"))))
-                m_sBeschreibung = If(r("Beschreibung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Beschreibung"))))
-                m_sSuchbegriffe = If(r("Suchbegriffe") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Suchbegriffe"))))
-                m_daGueltig_ab = If(r("Gueltig_ab") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Gueltig_ab"))))
-                m_daGueltig_bis = If(r("Gueltig_bis") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Gueltig_bis"))))
-                m_bAktiv = If(r("Aktiv") Is DBNull.Value, SqlBoolean.Null, New SqlBoolean(CBool(r("Aktiv"))))
-                m_daErstellt_am = If(r("Erstellt_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Erstellt_am"))))
-                m_daMutiert_am = If(r("Mutiert_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Mutiert_am"))))
-                m_iMutierer = If(r("Mutierer") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Mutierer"))))
-                m_bIssue = If(r("Issue") Is DBNull.Value, SqlBoolean.Null, New SqlBoolean(CBool(r("Issue"))))
-                m_iIssue_Relevant_QUAVAREL = If(r("Issue_Relevant_QUAVAREL") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Issue_Relevant_QUAVAREL"))))
-                m_iIssue_Relevant_Veraenderung = If(r("Issue_Relevant_Veraenderung") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Issue_Relevant_Veraenderung"))))
-                m_sIssue_Bemerkung = If(r("Issue_Bemerkung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Issue_Bemerkung"))))
-            End If
-            Return dtReturn
-        Catch ex As Exception
-            Throw New Exception("clsThema::" & sMethode & "::Error occured.", ex)
-        Finally
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Close()
-            End If
-            scmCommand.Dispose()
-            sdaSqlDataAdapter.Dispose()
-        End Try
-    End Function
+    Private Sub Felder_Laden(ByVal r As DataRow)
+        m_iThemanNr = CInt(r("ThemanNr"))
+        m_sTitel = If(r("Titel") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Titel"))))
+        m_iKategorieNr = If(r("KategorieNr") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("KategorieNr"))))
+        m_sBeschreibung = If(r("Beschreibung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Beschreibung"))))
+        m_sSuchbegriffe = If(r("Suchbegriffe") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Suchbegriffe"))))
+        m_daGueltig_ab = If(r("Gueltig_ab") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Gueltig_ab"))))
+        m_daGueltig_bis = If(r("Gueltig_bis") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Gueltig_bis"))))
+        m_bAktiv = If(r("Aktiv") Is DBNull.Value, SqlBoolean.Null, New SqlBoolean(CBool(r("Aktiv"))))
+        m_daErstellt_am = If(r("Erstellt_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Erstellt_am"))))
+        m_daMutiert_am = If(r("Mutiert_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Mutiert_am"))))
+        m_iMutierer = If(r("Mutierer") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Mutierer"))))
+        m_bIssue = If(r("Issue") Is DBNull.Value, SqlBoolean.Null, New SqlBoolean(CBool(r("Issue"))))
+        m_iIssue_Relevant_QUAVAREL = If(r("Issue_Relevant_QUAVAREL") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Issue_Relevant_QUAVAREL"))))
+        m_iIssue_Relevant_Veraenderung = If(r("Issue_Relevant_Veraenderung") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Issue_Relevant_Veraenderung"))))
+        m_sIssue_Bemerkung = If(r("Issue_Bemerkung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Issue_Bemerkung"))))
+    End Sub
 #End Region
 
 End Class

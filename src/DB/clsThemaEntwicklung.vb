@@ -133,40 +133,19 @@ Public Class clsThemaEntwicklung
     ''' Runs one procedure that changes a row: with all fields or with the number only.
     ''' </summary>
     Private Function Ausfuehren(ByVal sProzedur As String, ByVal sMethode As String, ByVal bAlleFelder As Boolean) As Boolean
-        Dim scmCommand As New SqlClient.SqlCommand("dbo.[" & sProzedur & "]", m_scoMainConnection)
-        scmCommand.CommandType = CommandType.StoredProcedure
-        Try
-            scmCommand.Parameters.Add("@iThemaEntwicklungNr", SqlDbType.Int, 4).Value = m_iThemaEntwicklungNr
-            If bAlleFelder Then
-                scmCommand.Parameters.Add("@iThemaNr", SqlDbType.Int, 4).Value = m_iThemaNr
-                scmCommand.Parameters.Add("@sBezeichnung", SqlDbType.VarChar, 255).Value = m_sBezeichnung
-                scmCommand.Parameters.Add("@blobDokument", SqlDbType.Image).Value = m_blobDokument
-                scmCommand.Parameters.Add("@sRTFText", SqlDbType.VarChar, 8000).Value = m_sRTFText
-                scmCommand.Parameters.Add("@bAktiv", SqlDbType.Bit, 1).Value = m_bAktiv
-                scmCommand.Parameters.Add("@daErstellt_am", SqlDbType.DateTime, 8).Value = m_daErstellt_am
-                scmCommand.Parameters.Add("@daMutiert_am", SqlDbType.DateTime, 8).Value = m_daMutiert_am
-                scmCommand.Parameters.Add("@iMutierer", SqlDbType.Int, 4).Value = m_iMutierer
-            End If
-            scmCommand.Parameters.Add("@iErrorCode", SqlDbType.Int, 4).Direction = ParameterDirection.Output
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Open()
-            ElseIf m_cpMainConnectionProvider.bIsTransactionPending Then
-                scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-            End If
-            m_iRowsAffected = scmCommand.ExecuteNonQuery()
-            m_iErrorCode = New SqlInt32(CInt(scmCommand.Parameters("@iErrorCode").Value))
-            If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
-                Throw New Exception("Stored Procedure '" & sProzedur & "' reported the ErrorCode: " + m_iErrorCode.ToString())
-            End If
-            Return True
-        Catch ex As Exception
-            Throw New Exception("clsThemaEntwicklung::" & sMethode & "::Error occured.", ex)
-        Finally
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Close()
-            End If
-            scmCommand.Dispose()
-        End Try
+        Dim scmCommand As New SqlClient.SqlCommand(sProzedur)
+        scmCommand.Parameters.Add("@iThemaEntwicklungNr", SqlDbType.Int, 4).Value = m_iThemaEntwicklungNr
+        If bAlleFelder Then
+            scmCommand.Parameters.Add("@iThemaNr", SqlDbType.Int, 4).Value = m_iThemaNr
+            scmCommand.Parameters.Add("@sBezeichnung", SqlDbType.VarChar, 255).Value = m_sBezeichnung
+            scmCommand.Parameters.Add("@blobDokument", SqlDbType.Image).Value = m_blobDokument
+            scmCommand.Parameters.Add("@sRTFText", SqlDbType.VarChar, 8000).Value = m_sRTFText
+            scmCommand.Parameters.Add("@bAktiv", SqlDbType.Bit, 1).Value = m_bAktiv
+            scmCommand.Parameters.Add("@daErstellt_am", SqlDbType.DateTime, 8).Value = m_daErstellt_am
+            scmCommand.Parameters.Add("@daMutiert_am", SqlDbType.DateTime, 8).Value = m_daMutiert_am
+            scmCommand.Parameters.Add("@iMutierer", SqlDbType.Int, 4).Value = m_iMutierer
+        End If
+        Return Prozedur_Ausfuehren(scmCommand, "clsThemaEntwicklung::" & sMethode)
     End Function
 
     ''' <summary>
@@ -174,46 +153,24 @@ Public Class clsThemaEntwicklung
     ''' table read; with no matching row the fields keep their values.
     ''' </summary>
     Public Overrides Function SelectOne() As DataTable
-        Dim scmCommand As New SqlClient.SqlCommand("dbo.[pr_ThemaEntwicklung_SelectOne]", m_scoMainConnection)
-        scmCommand.CommandType = CommandType.StoredProcedure
+        Dim scmCommand As New SqlClient.SqlCommand("pr_ThemaEntwicklung_SelectOne")
+        scmCommand.Parameters.Add("@iThemaEntwicklungNr", SqlDbType.Int, 4).Value = m_iThemaEntwicklungNr
         Dim dtReturn As New DataTable("ThemaEntwicklung")
-        Dim sdaSqlDataAdapter As New SqlClient.SqlDataAdapter(scmCommand)
-        Try
-            scmCommand.Parameters.Add("@iThemaEntwicklungNr", SqlDbType.Int, 4).Value = m_iThemaEntwicklungNr
-            scmCommand.Parameters.Add("@iErrorCode", SqlDbType.Int, 4).Direction = ParameterDirection.Output
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Open()
-            ElseIf m_cpMainConnectionProvider.bIsTransactionPending Then
-                scmCommand.Transaction = m_cpMainConnectionProvider.stCurrentTransaction
-            End If
-            sdaSqlDataAdapter.Fill(dtReturn)
-            m_iErrorCode = New SqlInt32(CInt(scmCommand.Parameters("@iErrorCode").Value))
-            If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
-                Throw New Exception("Stored Procedure 'pr_ThemaEntwicklung_SelectOne' reported the ErrorCode: " + m_iErrorCode.ToString())
-            End If
-            If dtReturn.Rows.Count > 0 Then
-                Dim r As DataRow = dtReturn.Rows(0)
-                m_iThemaEntwicklungNr = CInt(r("ThemaEntwicklungNr"))
-                m_iThemaNr = If(r("ThemaNr") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("ThemaNr"))))
-                m_sBezeichnung = If(r("Bezeichnung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Bezeichnung"))))
-                m_blobDokument = If(r("Dokument") Is DBNull.Value, SqlBinary.Null, New SqlBinary(CType(r("Dokument"), Byte())))
-                m_sRTFText = If(r("RTFText") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("RTFText"))))
-                m_bAktiv = If(r("Aktiv") Is DBNull.Value, SqlBoolean.Null, New SqlBoolean(CBool(r("Aktiv"))))
-                m_daErstellt_am = If(r("Erstellt_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Erstellt_am"))))
-                m_daMutiert_am = If(r("Mutiert_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Mutiert_am"))))
-                m_iMutierer = If(r("Mutierer") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Mutierer"))))
-            End If
-            Return dtReturn
-        Catch ex As Exception
-            Throw New Exception("clsThemaEntwicklung::SelectOne::Error occured.", ex)
-        Finally
-            If m_bMainConnectionIsCreatedLocal Then
-                m_scoMainConnection.Close()
-            End If
-            scmCommand.Dispose()
-            sdaSqlDataAdapter.Dispose()
-        End Try
+        Prozedur_Ausfuehren(scmCommand, "clsThemaEntwicklung::SelectOne", dtReturn, AddressOf Felder_Laden)
+        Return dtReturn
     End Function
+
+    Private Sub Felder_Laden(ByVal r As DataRow)
+        m_iThemaEntwicklungNr = CInt(r("ThemaEntwicklungNr"))
+        m_iThemaNr = If(r("ThemaNr") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("ThemaNr"))))
+        m_sBezeichnung = If(r("Bezeichnung") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("Bezeichnung"))))
+        m_blobDokument = If(r("Dokument") Is DBNull.Value, SqlBinary.Null, New SqlBinary(CType(r("Dokument"), Byte())))
+        m_sRTFText = If(r("RTFText") Is DBNull.Value, SqlString.Null, New SqlString(CStr(r("RTFText"))))
+        m_bAktiv = If(r("Aktiv") Is DBNull.Value, SqlBoolean.Null, New SqlBoolean(CBool(r("Aktiv"))))
+        m_daErstellt_am = If(r("Erstellt_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Erstellt_am"))))
+        m_daMutiert_am = If(r("Mutiert_am") Is DBNull.Value, SqlDateTime.Null, New SqlDateTime(CDate(r("Mutiert_am"))))
+        m_iMutierer = If(r("Mutierer") Is DBNull.Value, SqlInt32.Null, New SqlInt32(CInt(r("Mutierer"))))
+    End Sub
 #End Region
 
 End Class

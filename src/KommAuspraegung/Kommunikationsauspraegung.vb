@@ -33,17 +33,6 @@ Public Class Kommunikationsauspraegung
         Me.Controls.Add(Auspraegungsdokumente)
     End Sub
 
-    Private Function Ausfuehren(ByVal sql_cmd As SqlCommand) As DataTable
-        Dim daten As New DataTable
-        Using connection As New SqlConnection(ConnectionString)
-            sql_cmd.Connection = connection
-            sql_cmd.CommandType = CommandType.StoredProcedure
-            Dim da As New SqlDataAdapter(sql_cmd)
-            da.Fill(daten)
-        End Using
-        Return daten
-    End Function
-
     ''' <summary>
     ''' Loads the variant, its text (into a new file in TempFilePath) and its documents.
     ''' </summary>
@@ -52,7 +41,7 @@ Public Class Kommunikationsauspraegung
 
         Dim sql_cmd As New SqlCommand("sp_get_auspraegung_text")
         sql_cmd.Parameters.Add("@KommunikationAuspraegungnr", SqlDbType.Int, 4).Value = KommunikationAuspraegungnr
-        Dim daten As DataTable = Ausfuehren(sql_cmd)
+        Dim daten As DataTable = Ausfuehren(sql_cmd, ConnectionString).Tables(0)
         ShuEditor.Document = Path.Combine(TempFilePath, "RTF_" & Path.GetRandomFileName() & ".rtf")
         ' Without a stored text the file is not written and the editor starts empty.
         If daten.Rows.Count > 0 Then File.WriteAllBytes(ShuEditor.Document, daten.Rows(0)("Dokument"))
@@ -108,7 +97,7 @@ Public Class Kommunikationsauspraegung
         Dim sql_cmd As New SqlCommand("sp_update_auspraegung_text")
         sql_cmd.Parameters.Add("@KommunikationAuspraegungnr", SqlDbType.Int, 4).Value = KommunikationAuspraegungnr
         sql_cmd.Parameters.Add("@Dokument", SqlDbType.VarBinary, -1).Value = File.ReadAllBytes(filename)
-        Ausfuehren(sql_cmd)
+        Ausfuehren(sql_cmd, ConnectionString)
 
         Dim Kommunikation As New DB.Kommunikation
         Kommunikation.Get_Kommunikation(Kommunkationnr)
@@ -117,7 +106,7 @@ Public Class Kommunikationsauspraegung
         sql_cmd.Parameters.Add("@text", SqlDbType.VarChar, 4096).Value = Strings.Left(rtftext, 4096)
         sql_cmd.Parameters.Add("@TYPE", SqlDbType.Int, 4).Value = 2
         sql_cmd.Parameters.Add("@Themanr", SqlDbType.Int, 4).Value = Kommunikation.iThemaNr.Value
-        Ausfuehren(sql_cmd)
+        Ausfuehren(sql_cmd, ConnectionString)
         Kommunikation.Dispose()
 
         Auspraegung.Get_Kommunikationauspraegung(KommunikationAuspraegungnr)

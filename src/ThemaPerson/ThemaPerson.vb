@@ -58,17 +58,6 @@ Public Class ThemaPerson
         Me.Controls.Add(tsPersonen)
     End Sub
 
-    Private Function Ausfuehren(ByVal sql_cmd As SqlCommand) As DataSet
-        Dim ds As New DataSet
-        Using connection As New SqlConnection(ConnectionString)
-            sql_cmd.Connection = connection
-            sql_cmd.CommandType = CommandType.StoredProcedure
-            Dim da As New SqlDataAdapter(sql_cmd)
-            da.Fill(ds)
-        End Using
-        Return ds
-    End Function
-
     ''' <summary>
     ''' Lists the linked persons and offers the active employees not yet linked for adding.
     ''' </summary>
@@ -78,7 +67,7 @@ Public Class ThemaPerson
         If String.IsNullOrEmpty(ConnectionString) Then Exit Sub
         Dim sql_cmd As New SqlCommand("sp_get_themaperson")
         sql_cmd.Parameters.Add("@Themanr", SqlDbType.Int, 4).Value = mThemaNr
-        Dim ds As DataSet = Ausfuehren(sql_cmd)
+        Dim ds As DataSet = Ausfuehren(sql_cmd, ConnectionString)
         For Each row As DataRow In ds.Tables(0).Rows
             Dim item As ListViewItem = lvPersonen.Items.Add(row("Name").ToString)
             item.SubItems.Add(row("Vorname").ToString)
@@ -95,7 +84,7 @@ Public Class ThemaPerson
     Private Sub Person_Aendern(ByVal sql_cmd As SqlCommand, ByVal Personnr As Integer)
         sql_cmd.Parameters.Add("@Themanr", SqlDbType.Int, 4).Value = mThemaNr
         sql_cmd.Parameters.Add("@Mitarbeiternr", SqlDbType.Int, 4).Value = Personnr
-        Ausfuehren(sql_cmd)
+        Ausfuehren(sql_cmd, ConnectionString)
         Refresh_Personen()
     End Sub
 

@@ -54,24 +54,13 @@ Public Class Dokumente
         Me.Controls.Add(tsDokumente)
     End Sub
 
-    Private Function Ausfuehren(ByVal sql_cmd As SqlCommand) As DataTable
-        Dim daten As New DataTable
-        Using connection As New SqlConnection(ConnectionString)
-            sql_cmd.Connection = connection
-            sql_cmd.CommandType = CommandType.StoredProcedure
-            Dim da As New SqlDataAdapter(sql_cmd)
-            da.Fill(daten)
-        End Using
-        Return daten
-    End Function
-
     Private Sub Refresh_Dokumente()
         lvDokumente.Items.Clear()
         If String.IsNullOrEmpty(ConnectionString) Then Exit Sub
         Dim sql_cmd As New SqlCommand("sp_get_dokumente")
         sql_cmd.Parameters.Add("@Keyvalue", SqlDbType.Int, 4).Value = mThemaNr
         sql_cmd.Parameters.Add("@Doktype", SqlDbType.Int, 4).Value = mDoktype
-        For Each row As DataRow In Ausfuehren(sql_cmd).Rows
+        For Each row As DataRow In Ausfuehren(sql_cmd, ConnectionString).Tables(0).Rows
             Dim item As ListViewItem = lvDokumente.Items.Add(row("Dateiname").ToString)
             item.SubItems.Add(row("Erstellt_am").ToString)
             item.Tag = row("Dokumentnr")
@@ -88,7 +77,7 @@ Public Class Dokumente
         sql_cmd.Parameters.Add("@Dateiname", SqlDbType.VarChar, 255).Value = Path.GetFileName(Dateiname)
         sql_cmd.Parameters.Add("@Dokument", SqlDbType.VarBinary, -1).Value = File.ReadAllBytes(Dateiname)
         sql_cmd.Parameters.Add("@Mutierer", SqlDbType.Int, 4).Value = Mitarbeiternr
-        Ausfuehren(sql_cmd)
+        Ausfuehren(sql_cmd, ConnectionString)
         Refresh_Dokumente()
     End Sub
 
@@ -99,7 +88,7 @@ Public Class Dokumente
     Friend Sub Dokument_Oeffnen(ByVal Dokumentnr As Integer)
         Dim sql_cmd As New SqlCommand("sp_get_dokument")
         sql_cmd.Parameters.Add("@Dokumentnr", SqlDbType.Int, 4).Value = Dokumentnr
-        Dim row As DataRow = Ausfuehren(sql_cmd).Rows(0)
+        Dim row As DataRow = Ausfuehren(sql_cmd, ConnectionString).Tables(0).Rows(0)
         Dim Dateiname As String = Path.Combine(TempFilePath, row("Dateiname").ToString)
         File.WriteAllBytes(Dateiname, row("Dokument"))
         Datei_Oeffnen(Dateiname)
@@ -108,7 +97,7 @@ Public Class Dokumente
     Friend Sub Dokument_Loeschen(ByVal Dokumentnr As Integer)
         Dim sql_cmd As New SqlCommand("sp_delete_dokument")
         sql_cmd.Parameters.Add("@Dokumentnr", SqlDbType.Int, 4).Value = Dokumentnr
-        Ausfuehren(sql_cmd)
+        Ausfuehren(sql_cmd, ConnectionString)
         Refresh_Dokumente()
     End Sub
 

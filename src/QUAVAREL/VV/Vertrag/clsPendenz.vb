@@ -35,17 +35,8 @@ Namespace QUAVAREL.VV.Vertrag
         ''' Runs the procedure of cmd on its own connection, stamped with the logged-in employee.
         ''' </summary>
         Private Sub Ausfuehren(ByVal cmd As SqlCommand)
-            Dim connection As New SqlConnection(sConnectionString)
-            cmd.Connection = connection
-            cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add("@Mutierer", SqlDbType.Int, 4).Value = Globals.clsmitarbeiter.iMitarbeiternr.Value
-            Try
-                connection.Open()
-                cmd.ExecuteNonQuery()
-            Finally
-                connection.Close()
-                cmd.Dispose()
-            End Try
+            Prozeduren.Ausfuehren(cmd, sConnectionString)
         End Sub
     End Class
 End Namespace
