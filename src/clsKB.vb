@@ -415,7 +415,7 @@ Public Class clsKB
 
                         Dim arr2() As String = Split(search, ";")
                         For rw2 = 0 To arr2.Length - 1
-                            ColAbsender.Add(arr2(rw2))
+                            If arr2(rw2) <> "" Then ColAbsender.Add(arr2(rw2))
                         Next
 
                     Case "B"
@@ -425,7 +425,7 @@ Public Class clsKB
 
                         Dim arr2() As String = Split(search, ";")
                         For rw2 = 0 To arr2.Length - 1
-                            ColAnspruchsgrupe.Add(arr2(rw2))
+                            If arr2(rw2) <> "" Then ColAnspruchsgrupe.Add(arr2(rw2))
                         Next
 
                     Case "C"
@@ -435,7 +435,7 @@ Public Class clsKB
 
                         Dim arr2() As String = Split(search, ";")
                         For rw2 = 0 To arr2.Length - 1
-                            ColThemengruppe.Add(arr2(rw2))
+                            If arr2(rw2) <> "" Then ColThemengruppe.Add(arr2(rw2))
                         Next
 
                 End Select

@@ -199,8 +199,8 @@ Public Class frm_KBParam
         Next
 
 
-        ' Cuts the last character; with at least one sender ticked, that is the trailing ';'.
-        Rollenparameter = Rollenparameter.Substring(0, Len(Rollenparameter) - 1)
+        ' Drops the trailing ';' of the list; a list left empty stays "A:".
+        Rollenparameter = Rollenparameter.TrimEnd(";")
         Rollenparameter = Rollenparameter + "@" + "B:"
 
         For i = 0 To clbAnspruchsgruppe.Items.Count - 1
@@ -214,7 +214,7 @@ Public Class frm_KBParam
             End If
         Next
 
-        Rollenparameter = Rollenparameter.Substring(0, Len(Rollenparameter) - 1)
+        Rollenparameter = Rollenparameter.TrimEnd(";")
         Rollenparameter = Rollenparameter + "@" + "C:"
         For i = 0 To clbThemengruppe.Items.Count - 1
             If clbThemengruppe.GetItemChecked(i) Then
@@ -227,7 +227,7 @@ Public Class frm_KBParam
             End If
         Next
 
-        Rollenparameter = Rollenparameter.Substring(0, Len(Rollenparameter) - 1)
+        Rollenparameter = Rollenparameter.TrimEnd(";")
         kb.Save_Rollenparameter(RolleID, Rollenparameter)
         ' Reloads the parameters, so picking the role again and the next save see this row.
         kb.Get_Stammdaten()

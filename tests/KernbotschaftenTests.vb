@@ -280,11 +280,20 @@ Public Class KernbotschaftenTests
         Assert.Equal({"Kommunikation"}, frm.clbAbsender.CheckedItems.Cast(Of String))
         Assert.Equal({"Medien"}, frm.clbAnspruchsgruppe.CheckedItems.Cast(Of String))
         Assert.Equal({"Produkte"}, frm.clbThemengruppe.CheckedItems.Cast(Of String))
+
+        ' A list left empty keeps the role's other lists.
+        frm.clbAbsender.SetItemChecked(frm.clbAbsender.Items.IndexOf("Kommunikation"), False)
+        frm.BtnSpeichern.PerformClick()
+        frm.LBRolle.SelectedItem = "Administrator"
+        frm.LBRolle.SelectedItem = "Leser"
+        Assert.Empty(frm.clbAbsender.CheckedItems)
+        Assert.Equal({"Medien"}, frm.clbAnspruchsgruppe.CheckedItems.Cast(Of String))
+        Assert.Equal({"Produkte"}, frm.clbThemengruppe.CheckedItems.Cast(Of String))
         frm.Close()
 
         Dim kb As New clsKB
         kb.Get_Stammdaten()
-        Assert.Equal("R:2@A:3@B:3@C:3", kb.Get_Parameter(kb.Check_Rollenparameter(2)))
+        Assert.Equal("R:2@A:@B:3@C:3", kb.Get_Parameter(kb.Check_Rollenparameter(2)))
     End Sub
 
     <Fact>
