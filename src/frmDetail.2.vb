@@ -307,11 +307,13 @@ Partial Public Class frmDetail
             If thema.iIssue_Relevant_QUAVAREL.IsNull Then
                 ' -1 marks an unset relevance in the combo box.
                 cbboxRelevanzQUAVAREL.SelectedValue = -1
+                cbboxRelevanzQUAVAREL.SelectedIndex = -1 ' Mono selects the first entry on -1 above
             Else
                 cbboxRelevanzQUAVAREL.SelectedValue = thema.iIssue_Relevant_QUAVAREL.Value
             End If
             If thema.iIssue_Relevant_Veraenderung.IsNull Then
                 cbboxissueveraenderung.SelectedValue = -1
+                cbboxissueveraenderung.SelectedIndex = -1
             Else
                 cbboxissueveraenderung.SelectedValue = thema.iIssue_Relevant_Veraenderung.Value
             End If
@@ -328,10 +330,9 @@ Partial Public Class frmDetail
             FormDataChanged = False
 
         Catch ex As Exception
-            ' Every item in ToolStrip1 must be a ToolStripButton or this cast throws. After a
-            ' failed load only Quit and New stay enabled before security settings are applied
-            ' again.
-            For Each ctrl As ToolStripButton In ToolStrip1.Items
+            ' After a failed load only Quit and New stay enabled before security settings are
+            ' applied again.
+            For Each ctrl As ToolStripItem In ToolStrip1.Items
                 ctrl.Enabled = False
             Next
             TSBtnQuit.Enabled = True
@@ -454,6 +455,12 @@ Partial Public Class frmDetail
         ' deletes it if it is still flagged as new.
         Aktuelles_Thema = thema.Add_New
         Get_Data(Aktuelles_Thema)
+        ' The persons and the secondary categories are the new topic's (none).
+        ThemaPerson1.ThemaNr = Aktuelles_Thema
+        Nebenkategoriedaten = Kategorien.get_Nebenkategorien(Aktuelles_Thema)
+        For i As Integer = 0 To clbNebenkategorien.Items.Count - 1
+            clbNebenkategorien.SetItemChecked(i, False)
+        Next
     End Sub
 
     Private Sub TSBtnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBtnQuit.Click

@@ -43,10 +43,6 @@ Public Class frmThemenübersicht
         themen.cpMainConnectionProvider = conn
 
 
-        ' Selecting a node in Find_Keyvalue fires AfterSelect and Refresh_Details before the two
-        ' combo boxes below get their data source, so the issue combo values set for that first
-        ' topic are set on unbound lists.
-        If iKeyValue <> 0 Then Find_Keyvalue(iKeyValue)
         issuerelevanztkb = Stammdaten.Get_Stammdaten("IssueRelevanzQUAVAREL", "")
         issuerelevanztkbveraenderung = Stammdaten.Get_Stammdaten("IssueRelevanzQUAVARELVeraenderung", "")
         cbboxRelevanzQUAVAREL.DataSource = issuerelevanztkb
@@ -56,6 +52,8 @@ Public Class frmThemenübersicht
         cbboxissueveraenderung.DataSource = issuerelevanztkbveraenderung
         cbboxissueveraenderung.ValueMember = "Keyvalue"
         cbboxissueveraenderung.DisplayMember = "Bezeichnung"
+        ' After the combo boxes are bound, so the found topic's issue values show.
+        If iKeyValue <> 0 Then Find_Keyvalue(iKeyValue)
     End Sub
 
     Private Sub TreeKategorien_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeKategorien.AfterSelect
@@ -195,6 +193,7 @@ Public Class frmThemenübersicht
                 End If
                 If Thema.iIssue_Relevant_QUAVAREL.IsNull Then
                     cbboxRelevanzQUAVAREL.SelectedValue = -1
+                    cbboxRelevanzQUAVAREL.SelectedIndex = -1 ' Mono selects the first entry on -1 above
                 Else
 
                     cbboxRelevanzQUAVAREL.SelectedValue = Thema.iIssue_Relevant_QUAVAREL.Value
@@ -202,6 +201,7 @@ Public Class frmThemenübersicht
                 End If
                 If Thema.iIssue_Relevant_Veraenderung.IsNull Then
                     cbboxissueveraenderung.SelectedValue = -1
+                    cbboxissueveraenderung.SelectedIndex = -1
 
                 Else
 
@@ -270,6 +270,7 @@ Public Class frmThemenübersicht
                 Next
             End If
         Next
+        Refresh_Details()
 
     End Sub
 
@@ -310,6 +311,7 @@ Public Class frmThemenübersicht
                 Next
             End If
         Next
+        Refresh_Details()
     End Sub
 
     Private Sub fsuche_Treffer_Anzeigen(ByVal keyvalues As Integer) Handles fsuche.Treffer_Anzeigen

@@ -15,6 +15,8 @@ Public Module TestDb
     Public Sub Anmelden()
         If angemeldet Then Exit Sub
         Oeffner_Umleiten()
+        ' An error that the program leaves to Mono's error dialog fails the test instead of waiting.
+        AddHandler Application.ThreadException, Sub(sender, e) Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(e.Exception).Throw()
         Assert.True(Start.Anmelden("root"))
         angemeldet = True
     End Sub

@@ -116,6 +116,20 @@ Public Class ThemenScreensTests
         Assert.Equal(1, frm.cbboxRelevanzQUAVAREL.SelectedValue)
         Assert.Equal("Wird laufend beobachtet", frm.txtIssueBemerkung.Text)
 
+        ' A category without topics empties the panel; its detail form (topic 0) fails to load and
+        ' opens with only Quit and New, unchanged.
+        Kategorie_Waehlen(frm, 1)
+        Assert.Equal("", frm.txtMutierer.Text)
+        Assert.Empty(frm.TreeKommunikation.Nodes)
+        Assert.Equal(-1, frm.cbboxissueveraenderung.SelectedIndex)
+        frm.ThemaAnzeigenbearbeitenToolStripMenuItem.PerformClick()
+        Dim leer = main.MdiChildren.OfType(Of frmDetail).Single()
+        Assert.False(leer.TSBtnSave.Enabled)
+        Assert.True(leer.TSBtnNew.Enabled)
+        Assert.False(Feld(leer, "FormDataChanged"))
+        leer.Close()
+        Kategorie_Waehlen(frm, 4)
+
         frm.tsbtnrefresh.PerformClick()
         Assert.Equal("4", frm.TreeKategorien.SelectedNode.Tag)
 
@@ -140,6 +154,7 @@ Public Class ThemenScreensTests
         frm.TSBtnSuche.PerformClick()
         Assert.Equal("6", frm.TreeKategorien.SelectedNode.Tag)
         Assert.Equal(nr, frm.C1Themen.Columns("ThemanNr").Value)
+        Assert.Equal("Test " & nr, frm.txtTitel.Text)
 
         Kategorie_Waehlen(frm, 1)
         Ausloesen(frm.tstxtsuche.TextBox, "OnKeyDown", New KeyEventArgs(Keys.Return))
@@ -176,11 +191,14 @@ Public Class ThemenScreensTests
         suche.ÜbersichtAnzeigenToolStripMenuItem.PerformClick()
         Assert.Equal("6", frm.TreeKategorien.SelectedNode.Tag)
         Assert.Equal(nr, frm.C1Themen.Columns("ThemanNr").Value)
+        Assert.Equal("Test " & nr, frm.txtTitel.Text)
 
         suche.AnzeigenInNeuemFensterToolStripMenuItem.PerformClick()
         Application.DoEvents()
         Dim neu = main.MdiChildren.OfType(Of frmThemenübersicht).Single(Function(f) f IsNot frm)
         Assert.Equal(nr, neu.C1Themen.Columns("ThemanNr").Value)
+        Assert.Equal("Test " & nr, neu.txtTitel.Text)
+        Assert.Equal(-1, neu.cbboxRelevanzQUAVAREL.SelectedIndex)
         main.Close()
     End Sub
 
@@ -204,6 +222,14 @@ Public Class ThemenScreensTests
         f.cbboxRelevanzQUAVAREL.SelectedValue = 3
         f.txtIssueBemerkung.Text = "Bemerkung"
         f.TSBtnSave.PerformClick()
+
+        ' The form's own New loads a topic of its own, without persons, secondary categories or
+        ' issue values.
+        f.TSBtnNew.PerformClick()
+        Assert.Equal(Feld(f, "Aktuelles_Thema"), f.ThemaPerson1.ThemaNr)
+        Assert.NotEqual(nr, f.ThemaPerson1.ThemaNr)
+        Assert.Empty(f.clbNebenkategorien.CheckedItems)
+        Assert.Equal(-1, f.cbboxRelevanzQUAVAREL.SelectedIndex)
         f.Close()
 
         Dim t As New Thema

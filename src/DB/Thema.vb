@@ -53,7 +53,8 @@ Namespace DB
             conn.OpenConnection()
             daten = Me.SelectOne
             conn.CloseConnection(True)
-            MutiererText = Get_Mutierer(Me.iMutierer.Value)
+            ' A missing topic leaves the fields as they were (Null on a new instance) and no Mutierer.
+            MutiererText = If(Me.iMutierer.IsNull, "", Get_Mutierer(Me.iMutierer.Value))
         End Sub
 
         Public Sub Save_Data()
