@@ -284,9 +284,8 @@ Partial Public Class frmDetail
         SaveFileDialog1.DefaultExt = "rtf"
         SaveFileDialog1.Filter = "Rich Text Dateien|*.rtf|Text Dateien|*.txt|HTML Dateien|*.htm|Alle Dateien|*.*"
         SaveFileDialog1.FilterIndex = 1
-        SaveFileDialog1.ShowDialog()
-        ' Nothing is written when no file name was chosen.
-        If SaveFileDialog1.FileName = "" Then
+        ' Nothing is written when the dialog is cancelled or no file name was chosen.
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK OrElse SaveFileDialog1.FileName = "" Then
             Return
         End If
         Dim p, Localtype As String
@@ -557,7 +556,7 @@ Partial Public Class frmDetail
 
     Private Sub C1Pendenzen_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles C1Pendenzen.DoubleClick
         Try
-            ' Opened non-modal with ThemaNr 0. This list is not refreshed when it closes.
+            ' Opened non-modal with ThemaNr 0. The list reloads when it closes (evh_Pendenz_Closed).
             Dim pendenzForm As New frmPendenz(C1Pendenzen.Columns("Pendenznr").Value, 0, FormReadonly, False)
             pendenzForm.MdiParent = MdiParent
             pendenzForm.Show()

@@ -28,6 +28,8 @@ Partial Public Class frmDetail
         TabControlKommunikation.SuspendLayout()
         Me.Cursor = Cursors.WaitCursor
 
+        ' Under Mono, clearing pages that hold the focus moves it into the emptied tab control.
+        TabControlKommunikation.Focus()
         TabControlKommunikation.TabPages.Clear()
         ' Requires a selected communication node; its Tag holds the communication number.
         dt = Kommunikation.Get_Auspraegungen(TreeKommunikation.SelectedNode.Tag)
@@ -253,7 +255,8 @@ Partial Public Class frmDetail
 
 
     Private Sub evh_Pendenz_Closed() Handles evh.Pendenz_Closed
-
+        ' A closed detail form still gets the event.
+        If Not IsDisposed Then Refresh_Uebersicht()
     End Sub
     ''' <summary>
     ''' Asks about unsaved development text first, then about each variant page. Yes saves. No

@@ -38,6 +38,9 @@ Public Class ThemenControlsTests
         AddHandler editor.RTFText_Changed, Sub() aenderungen += 1
         AddHandler editor.SaveExtended_Clicked, Sub(filename, rtftext) gespeichert = {filename, rtftext}
 
+        ' With no document, Speichern writes nothing.
+        editor.tsbtnSpeichern.PerformClick()
+        Assert.Null(gespeichert)
         editor.Document = datei
         editor.set_Dokument()
         Assert.Equal("Erster Entwurf", editor.rtbText.Text.TrimEnd())

@@ -355,6 +355,12 @@ Public Class ThemenScreensTests
         Assert.Equal("Kommunikationsauspraegung", variante.Name)
         Assert.Equal(kurz, variante.KommunikationAuspraegungnr)
 
+        ' A variant added while the focus is on a variant page.
+        variante.Focus()
+        a.Add_New(mitteilung, "Neu")
+        f.Refresh_Auspraegungen()
+        Assert.Equal({"Kurz", "Lang", "Neu"}, Texte(f.TabControlKommunikation.TabPages))
+
         f.TreeKommunikation.SelectedNode = f.TreeKommunikation.Nodes(1)
         Assert.Equal({"Ausprägung"}, Texte(f.TabControlKommunikation.TabPages))
         f.Close()
@@ -418,7 +424,10 @@ Public Class ThemenScreensTests
         Ausloesen(grid, "OnDoubleClick", EventArgs.Empty)
         Dim offen = Application.OpenForms.OfType(Of frmPendenz).Single()
         Assert.Equal("Später " & nr, offen.txtTitel.Text)
-        offen.Close()
+        ' Closing it reloads the list.
+        offen.txtTitel.Text = "Später geändert " & nr
+        offen.btnOK.PerformClick()
+        Assert.Equal("Später geändert " & nr, grid.Columns("Titel").CellValue(Zeile(grid, "Pendenznr", spaeter)))
         f.Close()
     End Sub
 

@@ -54,6 +54,7 @@ Public Class SHURTFEditor
     End Sub
 
     Public Sub Save_Extended()
+        If Document Is Nothing Then Return
         rtbText.SaveFile(Document, RichTextBoxStreamType.RichText)
         RaiseEvent SaveExtended_Clicked(Document, rtbText.Text)
     End Sub
