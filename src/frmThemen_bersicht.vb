@@ -185,7 +185,7 @@ Public Class frmThemenübersicht
             'Issue
             Try
                 ' Null values reset the controls (unchecked, -1, empty) so nothing from the
-                ' previously shown topic remains.
+                ' previously shown topic remains; a value without an entry (0) leaves a combo blank.
                 If Thema.bIssue.IsNull Then
                     cbissue.Checked = False
                 Else
@@ -196,6 +196,7 @@ Public Class frmThemenübersicht
                     cbboxRelevanzQUAVAREL.SelectedIndex = -1 ' Mono selects the first entry on -1 above
                 Else
 
+                    cbboxRelevanzQUAVAREL.SelectedIndex = -1 ' Mono leaves an entry selected on a value without one
                     cbboxRelevanzQUAVAREL.SelectedValue = Thema.iIssue_Relevant_QUAVAREL.Value
 
                 End If
@@ -205,6 +206,7 @@ Public Class frmThemenübersicht
 
                 Else
 
+                    cbboxissueveraenderung.SelectedIndex = -1
                     cbboxissueveraenderung.SelectedValue = Thema.iIssue_Relevant_Veraenderung.Value
 
                 End If

@@ -133,12 +133,20 @@ Public Class ThemenScreensTests
         frm.tsbtnrefresh.PerformClick()
         Assert.Equal("4", frm.TreeKategorien.SelectedNode.Tag)
 
-        ' A topic changed elsewhere shows once a detail form closes.
+        ' A topic changed elsewhere shows once a detail form closes. Saved with blank issue combos
+        ' it holds 0 / 0, shown blank after a topic with values.
         Dim nr = Neues_Thema(4)
         Dim d = Detail(nr)
+        d.TSBtnSave.PerformClick()
         d.Close()
         Assert.Equal("4", frm.TreeKategorien.SelectedNode.Tag)
-        Zeile(frm.C1Themen, "ThemanNr", nr)
+        For Each thema In {1, nr}
+            i = Zeile(frm.C1Themen, "ThemanNr", thema)
+            Ausloesen(frm.C1Themen, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, frm.C1Themen.GetRowDisplayRectangle(i, False).Y + 2, 0))
+        Next
+        Assert.Equal("Test " & nr, frm.txtTitel.Text)
+        Assert.Equal(-1, frm.cbboxRelevanzQUAVAREL.SelectedIndex)
+        Assert.Equal(-1, frm.cbboxissueveraenderung.SelectedIndex)
         main.Close()
         Call New Thema().Delete(nr)
     End Sub
