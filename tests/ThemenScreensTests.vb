@@ -78,6 +78,14 @@ Public Class ThemenScreensTests
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Tag).OfType(Of Integer)()
     End Function
 
+    ''' <summary>
+    ''' A left click on the overview's row of the topic.
+    ''' </summary>
+    Private Sub Anklicken(ByVal frm As frmThemenübersicht, ByVal nr As Integer)
+        Dim i = Zeile(frm.C1Themen, "ThemanNr", nr)
+        Ausloesen(frm.C1Themen, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, frm.C1Themen.GetRowDisplayRectangle(i, False).Y + 2, 0))
+    End Sub
+
     Private Function Werte(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal spalte As String) As Integer()
         Return Zeilen(grid).Select(Function(i) CInt(grid.Columns(spalte).CellValue(i))).OrderBy(Function(n) n).ToArray()
     End Function
@@ -99,14 +107,13 @@ Public Class ThemenScreensTests
         Assert.Equal({"Gesellschaft", "Politik", "Wirtschaft"}, Texte(frm.TreeKategorien.Nodes))
 
         Kategorie_Waehlen(frm, 4)
-        Dim i = Zeile(frm.C1Themen, "ThemanNr", 1)
         Dim themen As DataTable = frm.C1Themen.DataSource
         Assert.Equal(DBNull.Value, themen.Select("ThemanNr = 1")(0)("Gueltig_bis"))
         Assert.Equal("Gültig ab", frm.C1Themen.Columns("Gueltig_ab").Caption)
         Assert.False(frm.C1Themen.Splits(0).DisplayColumns("ThemanNr").Visible)
 
         ' A click on the row shows it in the detail panel.
-        Ausloesen(frm.C1Themen, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, frm.C1Themen.GetRowDisplayRectangle(i, False).Y + 2, 0))
+        Anklicken(frm, 1)
         Assert.Equal("Bankkundengeheimnis", frm.txtTitel.Text)
         Assert.Equal("", frm.txtGueltigBis.Text)
         Assert.Equal("Finanzplatz", frm.txtKategorie.Text)
@@ -140,10 +147,8 @@ Public Class ThemenScreensTests
         d.TSBtnSave.PerformClick()
         d.Close()
         Assert.Equal("4", frm.TreeKategorien.SelectedNode.Tag)
-        For Each thema In {1, nr}
-            i = Zeile(frm.C1Themen, "ThemanNr", thema)
-            Ausloesen(frm.C1Themen, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, frm.C1Themen.GetRowDisplayRectangle(i, False).Y + 2, 0))
-        Next
+        Anklicken(frm, 1)
+        Anklicken(frm, nr)
         Assert.Equal("Test " & nr, frm.txtTitel.Text)
         Assert.Equal(-1, frm.cbboxRelevanzQUAVAREL.SelectedIndex)
         Assert.Equal(-1, frm.cbboxissueveraenderung.SelectedIndex)
