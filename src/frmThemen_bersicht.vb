@@ -191,22 +191,20 @@ Public Class frmThemenübersicht
                 Else
                     cbissue.Checked = Thema.bIssue.Value
                 End If
+                cbboxRelevanzQUAVAREL.SelectedIndex = -1 ' Mono leaves an entry selected on -1 or a value without one
                 If Thema.iIssue_Relevant_QUAVAREL.IsNull Then
                     cbboxRelevanzQUAVAREL.SelectedValue = -1
-                    cbboxRelevanzQUAVAREL.SelectedIndex = -1 ' Mono selects the first entry on -1 above
                 Else
 
-                    cbboxRelevanzQUAVAREL.SelectedIndex = -1 ' Mono leaves an entry selected on a value without one
                     cbboxRelevanzQUAVAREL.SelectedValue = Thema.iIssue_Relevant_QUAVAREL.Value
 
                 End If
+                cbboxissueveraenderung.SelectedIndex = -1
                 If Thema.iIssue_Relevant_Veraenderung.IsNull Then
                     cbboxissueveraenderung.SelectedValue = -1
-                    cbboxissueveraenderung.SelectedIndex = -1
 
                 Else
 
-                    cbboxissueveraenderung.SelectedIndex = -1
                     cbboxissueveraenderung.SelectedValue = Thema.iIssue_Relevant_Veraenderung.Value
 
                 End If
