@@ -348,8 +348,8 @@ Public Class clsKB
             .Parameters.Add("@Artikelnr", SqlDbType.Int, 4)
             .Parameters.Add("@Beziehungnr", SqlDbType.Int, 4)
             .Parameters.Add("@aktiv", SqlDbType.Int, 4)
-            .Parameters.Add("@mutierer ", SqlDbType.Int, 4)
-            .Parameters.Add("@typ ", SqlDbType.Int, 4)
+            .Parameters.Add("@mutierer", SqlDbType.Int, 4)
+            .Parameters.Add("@typ", SqlDbType.Int, 4)
 
             .Parameters.Item(0).Value = Artikelnr
             .Parameters.Item(1).Value = beziehungnr
@@ -376,8 +376,8 @@ Public Class clsKB
     End Function
     ''' <summary>
     ''' Reads the first parameter row whose Beschreibung starts with "R:" plus the role number and
-    ''' splits it on "@". Segments starting with A, B or C go to the sender, stakeholder group and
-    ''' topic group collections.
+    ''' "@", and splits it on "@". Segments starting with A, B or C go to the sender, stakeholder
+    ''' group and topic group collections.
     ''' </summary>
     Public Function Get_Rollenparameter(ByVal Rollenr As Integer, ByRef ColAbsender As Collection, ByRef ColAnspruchsgrupe As Collection, ByRef ColThemengruppe As Collection)
         Try
@@ -385,8 +385,9 @@ Public Class clsKB
             ColAnspruchsgrupe.Clear()
             ColThemengruppe.Clear()
 
-            ' Trim leaves the text unchanged for an Integer; e.g. role 5 gives "R:5".
-            Dim search As String = "R:" + Trim(Rollenr.ToString)
+            ' Trim leaves the text unchanged for an Integer; e.g. role 5 gives "R:5@", which "R:50@"
+            ' does not start with.
+            Dim search As String = "R:" + Trim(Rollenr.ToString) + "@"
 
             Dim row_arr() As String
             Dim Row As DataRow
@@ -451,7 +452,7 @@ Public Class clsKB
     ''' Save_Rollenparameter treats 0 as the signal to insert.
     ''' </summary>
     Public Function Check_Rollenparameter(ByVal Rollenr As Integer) As Integer
-        Dim search As String = "R:" + Trim(Rollenr.ToString)
+        Dim search As String = "R:" + Trim(Rollenr.ToString) + "@"
 
         Dim Row As DataRow
         For Each Row In Parameter.Rows
@@ -502,12 +503,13 @@ Public Class clsKB
                         "dbo.mitarbeiter_funktionsgruppe.mitarbeiternr INNER JOIN  dbo.funktionsgruppe_rolle ON dbo.mitarbeiter_funktionsgruppe.funktionsgruppenr = " +
                         "dbo.funktionsgruppe_rolle.Funktionsgrupperollenr"
 
-        sql_str = sql_str & " WHERE (dbo.mitarbeiter_funktionsgruppe.aktiv = 1) AND (dbo.funktionsgruppe_rolle.aktiv = 1) and dbo.mitarbeiter.mitarbeiternr=" + Globals.clsmitarbeiter.iMitarbeiternr.Value.ToString
+        sql_str = sql_str & " WHERE (dbo.mitarbeiter_funktionsgruppe.aktiv = 1) AND (dbo.funktionsgruppe_rolle.aktiv = 1) and dbo.mitarbeiter.mitarbeiternr=" + mitarbeiternr.ToString
 
         sqlconn.Open()
         Dim da As New SqlClient.SqlDataAdapter(sql_str, sqlconn)
         Dim dt As New DataTable
         da.Fill(dt)
+        sqlconn.Close()
         Return dt.Rows(0)(0)
     End Function
 

@@ -620,6 +620,7 @@ Public Class frmKB_Presentation
 
         Dim myBrush As Brush = New LinearGradientBrush(rect, layout.Background_From, layout.Background_to, LinearGradientMode.ForwardDiagonal)
         e.Graphics.FillRectangle(myBrush, rect)
+        myBrush.Dispose()
     End Sub
 
     Private Sub TileReport_Click(sender As Object, e As System.EventArgs) Handles TileReport.Click

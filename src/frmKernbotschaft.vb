@@ -138,7 +138,7 @@ Public Class frmKernbotschaft
     ''' <summary>
     ''' Key "*" matches every child control with a non-empty name, at any depth. MaskedTextBox
     ''' derives from TextBoxBase, not TextBox, so it needs its own test. RadioButton and
-    ''' CheckedListBox are not subclasses of CheckBox and get no handler here.
+    ''' CheckedListBox are not subclasses of CheckBox and get their own handlers.
     ''' </summary>
     Private Sub AddChanges(ByVal Container As Control)
         Dim ctls As New List(Of Control)
@@ -165,6 +165,8 @@ Public Class frmKernbotschaft
                 Dim ctlCheck As CheckBox = ctl
                 AddHandler ctlCheck.CheckedChanged, MyHandler
             End If
+            If TypeOf ctl Is RadioButton Then AddHandler CType(ctl, RadioButton).CheckedChanged, MyHandler
+            If TypeOf ctl Is CheckedListBox Then AddHandler CType(ctl, CheckedListBox).ItemCheck, AddressOf ChangesMade
         Next
         ' Both boxes are TextBoxes already hooked by the loop, so ChangesMade runs twice per edit;
         ' for these it only sets the flag.
@@ -235,13 +237,13 @@ Public Class frmKernbotschaft
     End Function
 
     ''' <summary>
-    ''' A mask holding only literals starts the picker at today with no time part. Otherwise CDate
-    ''' needs a complete date; partly typed digits raise an exception.
+    ''' A mask holding only literals starts the picker at today with no time part. A complete date
+    ''' is taken over; partly typed digits leave the picker as it is.
     ''' </summary>
     Private Sub dtGueltigAb_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtGueltigAb.Enter
         If txtGueltigab.Text = "  .  ." Then
             dtGueltigAb.Value = CDate(Now.ToShortDateString)
-        Else
+        ElseIf IsDate(txtGueltigab.Text) Then
             dtGueltigAb.Value = CDate(txtGueltigab.Text)
         End If
 
@@ -250,7 +252,7 @@ Public Class frmKernbotschaft
     Private Sub dtGueltigBis_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtGueltigBis.Enter
         If txtGueltigbis.Text = "  .  ." Then
             dtGueltigBis.Value = CDate(Now.ToShortDateString)
-        Else
+        ElseIf IsDate(txtGueltigbis.Text) Then
 
             dtGueltigBis.Value = CDate(txtGueltigbis.Text)
         End If

@@ -20,8 +20,8 @@ Public Class frm_KBParam
     Dim col2 As New Collection
     Dim col3 As New Collection
     ''' <summary>
-    ''' Number of the role last picked in LBRolle; it stays 0 until a role is picked, and Save uses
-    ''' it as it is.
+    ''' Number of the role last picked in LBRolle; 0 until a role is picked or when its parameters
+    ''' failed to load, and Save then saves nothing.
     ''' </summary>
     Dim RolleNr As Integer
 
@@ -45,6 +45,7 @@ Public Class frm_KBParam
                 Dim rec As New Rectangle(0, 0, .Width, .Height)
                 Dim b As Brush = New LinearGradientBrush(rec, c1, c2, LinearGradientMode.ForwardDiagonal)
                 e.Graphics.FillRectangle(b, rec)
+                b.Dispose()
             End With
         Catch
         End Try
@@ -157,7 +158,9 @@ Public Class frm_KBParam
                 End If
             Next
         Catch
-            ' On any error, show no ticks at all rather than a partly applied set.
+            ' On any error, show no ticks at all rather than a partly applied set, and pick no role
+            ' whose parameters a save would overwrite with these.
+            RolleNr = 0
             For i = 0 To clbAbsender.Items.Count - 1
                 clbAbsender.SetItemChecked(i, False)
             Next
@@ -180,6 +183,7 @@ Public Class frm_KBParam
         Dim anspruchsgruppenrow As DataRow
         Dim themengruppenrow As DataRow
 
+        If RolleNr = 0 Then Exit Sub
         RolleID = kb.Check_Rollenparameter(RolleNr)
         ' Worked example: role 5 with senders 3 and 7, stakeholder group 2 and topic group 4 gives
         ' "R:5@A:3;7@B:2@C:4".

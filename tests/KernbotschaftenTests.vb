@@ -56,6 +56,10 @@ Public Class KernbotschaftenTests
         Return Zeilen(frm).Select(Function(r) CInt(r("Artikelnr"))).Distinct().OrderBy(Function(n) n).ToArray()
     End Function
 
+    Private Function Geaendert(ByVal frm As frmKernbotschaft) As Boolean
+        Return GetType(frmKernbotschaft).GetField("FormDataChanged", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
+    End Function
+
     Private Function Userlog() As DataTable
         Return New DB.clsStammdaten().Get_Stammdaten("Userlog", "Userlognr")
     End Function
@@ -106,6 +110,8 @@ Public Class KernbotschaftenTests
         Finally
             Assert.True(Start.Anmelden("root"))
         End Try
+        ' The role asked for is that of the employee passed, not of the one logged in.
+        Assert.Equal(2, New clsKB().Get_CurrentRolle(2))
     End Sub
 
     <Fact>
@@ -206,9 +212,11 @@ Public Class KernbotschaftenTests
         Dim frm As New frmKernbotschaft(0, True)
         Dim nr = frm.Artikelnr
         frm.Show()
+        Assert.False(Geaendert(frm))
+        frm.rbReaktiveBotschaft.Checked = True
+        Assert.True(Geaendert(frm))
         frm.txtTitel.Text = "Test " & nr
         frm.txtArtikel.Text = "Testbotschaft " & nr
-        frm.rbReaktiveBotschaft.Checked = True
         frm.clbAbsender.SetItemChecked(frm.clbAbsender.Items.IndexOf("Kommunikation"), True)
         frm.clbAnspruchsgruppe.SetItemChecked(frm.clbAnspruchsgruppe.Items.IndexOf("Medien"), True)
         frm.clbThemengruppe.SetItemChecked(frm.clbThemengruppe.Items.IndexOf("Produkte"), True)
@@ -219,12 +227,19 @@ Public Class KernbotschaftenTests
         Assert.Equal("Kommunikation/Medien/Produkte/Testbotschaft " & nr, String.Join("/", zeile("Absender"), zeile("Anspruchsgruppe"), zeile("Themengruppe"), zeile("Artikel")))
         Assert.False(zeile("Aktiv_Reaktiv"))
 
-        ' Edited: the sender is swapped, the old link is deactivated.
+        ' Edited: the sender is swapped, the old link is deactivated. Ticks count as changes; a
+        ' partly typed date leaves the picker as it is.
         frm = New frmKernbotschaft(nr, False)
         frm.Show()
         Assert.Equal("Test " & nr, frm.txtTitel.Text)
         Assert.Equal({"Kommunikation"}, frm.clbAbsender.CheckedItems.Cast(Of String))
+        Assert.False(Geaendert(frm))
         frm.clbAbsender.SetItemChecked(frm.clbAbsender.Items.IndexOf("Kommunikation"), False)
+        Assert.True(Geaendert(frm))
+        Dim ab = frm.dtGueltigAb.Value
+        frm.txtGueltigab.Text = "1"
+        Ausloesen(frm.dtGueltigAb, "OnEnter", EventArgs.Empty)
+        Assert.Equal(ab, frm.dtGueltigAb.Value)
         frm.clbAbsender.SetItemChecked(frm.clbAbsender.Items.IndexOf("Bankrat"), True)
         frm.TSBtnSave.PerformClick()
         frm.Close()
@@ -264,6 +279,8 @@ Public Class KernbotschaftenTests
         TestDb.Anmelden()
         Dim frm As New frm_KBParam
         frm.Show()
+        ' Without a role picked, nothing is saved.
+        frm.BtnSpeichern.PerformClick()
         frm.LBRolle.SelectedItem = "Administrator"
         Assert.Equal({"Bankrat", "Geschäftsleitung"}, frm.clbAbsender.CheckedItems.Cast(Of String))
         Assert.Equal({"Kunden"}, frm.clbAnspruchsgruppe.CheckedItems.Cast(Of String))
@@ -294,6 +311,7 @@ Public Class KernbotschaftenTests
         Dim kb As New clsKB
         kb.Get_Stammdaten()
         Assert.Equal("R:2@A:@B:3@C:3", kb.Get_Parameter(kb.Check_Rollenparameter(2)))
+        Assert.Equal(0, kb.Check_Rollenparameter(0))
     End Sub
 
     <Fact>
@@ -327,6 +345,8 @@ Public Class KernbotschaftenTests
     Public Sub Role_parameter_is_inserted_with_key_0_and_updated_with_its_key()
         TestDb.Anmelden()
         Dim kb As New clsKB
+        ' Role 90011's row comes first but is not role 9001's.
+        kb.Save_Rollenparameter(0, "R:90011@A:7@B:7@C:7")
         kb.Get_Stammdaten()
         Assert.Equal(0, kb.Check_Rollenparameter(9001))
         kb.Save_Rollenparameter(0, "R:9001@A:1@B:2@C:3")
