@@ -47,6 +47,17 @@ Public Class StartTests
             ' A row of "Allgemein" applies to every form; an inactive row to none.
             Assert.Equal("Schliessen, Neu, Kopieren und Löschen", tips.MyTooltip.GetToolTip(f.ToolStrip1))
             Assert.Equal("", tips.MyTooltip.GetToolTip(f.clbAbsender))
+
+            ' Texts that cannot be loaded leave the form without tooltips.
+            Dim geladen = Globals.ToolTipDaten.Tables(0)
+            Globals.ToolTipDaten.Tables.Remove(geladen)
+            Try
+                Dim ohne As New QUAVAREL.VV.Utils.clsToolTips
+                TestDb.Ohne_Datenbank(Sub() ohne.Set_ToolTips(f))
+                Assert.Equal("", ohne.MyTooltip.GetToolTip(f.LBRolle))
+            Finally
+                Globals.ToolTipDaten.Tables.Add(geladen)
+            End Try
         End Using
     End Sub
 End Class

@@ -22,6 +22,20 @@ Public Module TestDb
     End Sub
 
     ''' <summary>
+    ''' Runs the action with the program's connection string pointing at a port of this machine
+    ''' where no database listens.
+    ''' </summary>
+    Public Sub Ohne_Datenbank(ByVal aktion As Action)
+        Dim verbindung = Globals.sConnectionString
+        Globals.sConnectionString = Text.RegularExpressions.Regex.Replace(verbindung, "127\.0\.0\.1,\d+", "127.0.0.1,1") & ";Connect Timeout=1"
+        Try
+            aktion()
+        Finally
+            Globals.sConnectionString = verbindung
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Puts an xdg-open first in PATH that only notes the files it is given, so no test starts a
     ''' real program.
     ''' </summary>

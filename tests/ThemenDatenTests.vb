@@ -72,7 +72,8 @@ Public Class ThemenDatenTests
         t.Save_Data()
         Dim eintrag As New ThemaEntwicklung
         Dim enr = eintrag.Add_New(nr, "Eintrag")
-        eintrag.Save_freitext(enr, "Vorher " & wort & " nachher", 1, nr)
+        ' Saved through an object that holds no entry: the topic is the one passed.
+        Call New ThemaEntwicklung().Save_freitext(enr, "Vorher " & wort & " nachher", 1, nr)
 
         Dim suche As New Thema
         suche.cpMainConnectionProvider = conn
@@ -124,6 +125,8 @@ Public Class ThemenDatenTests
         Dim k As New Kategorie
         k.Update_Nebenkategorie(3, nr, 1, 1)
         k.Update_Nebenkategorie(5, nr, 1, 1)
+        Dim gespeichert = New clsStammdaten().Get_Stammdaten("Nebenkategorie", "Themanr").Select("Themanr = " & nr & " AND Kategorienr = 3")
+        Assert.Equal(1, Assert.Single(gespeichert)("Mutierer"))
         Dim neben As DataTable = k.get_Nebenkategorien(nr)
         Assert.Equal({"Gesellschaft", "Regulierung"}, neben.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Bezeichnung"))).ToArray())
         Assert.Equal(3, neben.Rows(0)("Kategorienr"))
@@ -156,9 +159,14 @@ Public Class ThemenDatenTests
         Dim datei = Path.GetTempFileName()
         File.WriteAllBytes(datei, inhalt)
         Assert.True(e.Save_Dokument(datei))
-        Dim zurueck = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        ' Written over a larger file, which is cut to the document.
+        Dim zurueck = Path.GetTempFileName()
+        File.WriteAllBytes(zurueck, New Byte(4999) {})
         Assert.Equal(zurueck, e.Get_Dokument(zurueck))
         Assert.Equal(inhalt, File.ReadAllBytes(zurueck))
+        ' A save that cannot reach the database leaves the file as it is.
+        TestDb.Ohne_Datenbank(Sub() Assert.False(e.Save_Dokument(datei)))
+        Assert.Equal(inhalt, File.ReadAllBytes(datei))
         File.Delete(datei)
         File.Delete(zurueck)
 

@@ -15,7 +15,7 @@ Public Class Kategorie
         Load_Treedata()
 
         'Treeview erstellen
-        If Not treedata Is Nothing Then
+        If treedata.Tables.Count > 0 Then
             Dim oView As DataView
             oView = treedata.Tables(0).DefaultView
             Dim oTable As DataTable
@@ -202,7 +202,7 @@ Public Class Kategorie
         sqlCmd.Parameters.Add("@kategorienr", SqlDbType.Int, 4)
         sqlCmd.Parameters.Add("@themanr", SqlDbType.Int, 4)
         sqlCmd.Parameters.Add("@aktiv", SqlDbType.Int, 4)
-        sqlCmd.Parameters.Add("@mutierer ", SqlDbType.Int, 4)
+        sqlCmd.Parameters.Add("@mutierer", SqlDbType.Int, 4)
         ' Values are set by position, so this order must match the order in which the parameters
         ' were added.
         sqlCmd.Parameters(0).Value = kategorienr

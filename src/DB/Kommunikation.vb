@@ -172,14 +172,15 @@ Public Class Kommunikation
             .CommandType = CommandType.StoredProcedure
             .Connection = conn
         End With
-        ' Any query error is swallowed, Data stays empty, and the tree below is left cleared with
-        ' no nodes.
+        ' A query error is shown, Data stays empty, and the tree below is left cleared with no
+        ' nodes.
         Try
             conn.ConnectionString = sConnectionString
             conn.Open()
             adp.SelectCommand = Cmd
             adp.Fill(Data)
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             conn.Close() : adp.Dispose() : Cmd.Dispose()
         End Try

@@ -217,6 +217,7 @@ Namespace DB
 				'Tabelle aus der DataSource füllen
 				DB_dataAdapter.Fill(daten)
 			Catch ex As Exception
+				MsgBox(ex.Message)
 			Finally
 				DB_dbConnection.Close()
 				DB_dataAdapter.Dispose()
@@ -276,7 +277,7 @@ Namespace DB
 				' UBound is the last index, not the count. A stored 101-byte array has UBound 100,
 				' so exactly the 100 bytes saved by Save_Dokument are written back.
 				intLength = UBound(arrData)
-				Dim stream As New FileStream(Filename, FileMode.OpenOrCreate, FileAccess.Write)
+				Dim stream As New FileStream(Filename, FileMode.Create, FileAccess.Write)
 				stream.Write(arrData, 0, intLength)
 				stream.Close()
 
@@ -327,12 +328,10 @@ Namespace DB
 					DB_dataAdapter.Update(ds, "Dokument")
 				End If
 			Catch ex As Exception
-				' On any database failure the local file is reopened for output and closed, which
-				' leaves it empty. File number 1 must not be open elsewhere at this point.
-				FileOpen(1, Filename, OpenMode.Output)
-				FileClose(1)
+				' On any database failure the local file stays as it is.
 				Return False
-
+			Finally
+				dbConnection.Close()
 			End Try
 
 			strStream = Nothing
@@ -364,7 +363,7 @@ Namespace DB
 			dbCommand.Parameters.Add("@TYPE", SqlDbType.Int, 4)
 			dbCommand.Parameters(2).Value = TYPE
 			dbCommand.Parameters.Add("@Themanr", SqlDbType.Int, 4)
-			dbCommand.Parameters(3).Value = Me.iThemaNr.Value
+			dbCommand.Parameters(3).Value = themanr
 
 			dbCommand.CommandType = CommandType.StoredProcedure
 			dbCommand.Connection = dbConnection

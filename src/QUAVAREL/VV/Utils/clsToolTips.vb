@@ -61,6 +61,8 @@ Public Class clsToolTips
     Public Function Set_ToolTips(ByRef frm As Form)
 
         Load_Data()
+        ' Without loaded texts (the load failed) the form keeps no tooltips.
+        If ToolTipData.Tables.Count = 0 Then Exit Function
         MyTooltip.IsBalloon = True
         MyTooltip.UseFading = True
         MyTooltip.UseAnimation = True
