@@ -451,6 +451,8 @@ Partial Public Class frmDetail
 
     Private Sub TSBtnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSBtnNew.Click
         check_text_changes()
+        ' Unsaved changes of the topic shown are asked about first; Cancel keeps it.
+        If Not Check_Changes() Then Exit Sub
         ' The new record is created in the database before it is loaded. The closing handler
         ' deletes it if it is still flagged as new.
         Aktuelles_Thema = thema.Add_New

@@ -83,7 +83,8 @@ Partial Public Class frmDetail
 
     Private Sub AusprägungLöschenToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusprägungLöschenToolStripMenuItem1.Click
         Dim KAuspraegung As KommAuspraegung.Kommunikationsauspraegung
-        If msg.Show_MessageYesNoCancel(MyMessage.Message_IDs.DeleteItem) = Microsoft.VisualBasic.MsgBoxResult.Yes Then
+        ' Without a variant page there is nothing to delete and nothing is asked.
+        If TabControlKommunikation.SelectedTab IsNot Nothing AndAlso msg.Show_MessageYesNoCancel(MyMessage.Message_IDs.DeleteItem) = Microsoft.VisualBasic.MsgBoxResult.Yes Then
 
             ' Controls(0) is the variant control, since Refresh_Auspraegungen puts exactly one
             ' control on each page.
@@ -271,7 +272,6 @@ Partial Public Class frmDetail
             Save = MsgBox("Text im Entwicklungsbereich wurde geändert. Wollen Sie diesen speichern?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
             If Save = MsgBoxResult.No Then
                 Entwicklungstext_Changed = False
-                Exit Sub
             Else
                 ShuEditorEntwicklung.Save_Extended()
                 Entwicklungstext_Changed = False
@@ -311,7 +311,7 @@ Partial Public Class frmDetail
             iEntwicklungnr = TreeEntwicklung.SelectedNode.Tag
             ThemaEntwicklung.Get_ThemaEntwicklung(iEntwicklungnr)
             s = ThemaEntwicklung.sBezeichnung.Value
-            s = InputBox("Neue Bezeichnung eingeben", "Bezeichnung Themaentwicklung", "")
+            s = InputBox("Neue Bezeichnung eingeben", "Bezeichnung Themaentwicklung", s)
             If s <> "" Then
                 ThemaEntwicklung.sBezeichnung = s
                 ThemaEntwicklung.Save_Data()

@@ -120,6 +120,8 @@ Public Class frmSuche
     End Sub
 
     Private Sub AnzeigenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnzeigenToolStripMenuItem.Click
+        ' Without a current hit (empty result) the menu items do nothing.
+        If Not IsNumeric(C1Suchresultat.Columns(0).Value) Then Exit Sub
         RaiseEvent Treffer_Anzeigen(CInt(C1Suchresultat.Columns(0).Value))
     End Sub
 
@@ -141,6 +143,7 @@ Public Class frmSuche
     End Sub
 
     Private Sub AnzeigenInNeuemFensterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnzeigenInNeuemFensterToolStripMenuItem.Click
+        If Not IsNumeric(C1Suchresultat.Columns(0).Value) Then Exit Sub
 
         Dim showTopic As New frmThemenübersicht(CInt(C1Suchresultat.Columns(0).Value))
         showTopic.MdiParent = Me.MdiParent
@@ -153,6 +156,7 @@ Public Class frmSuche
     End Sub
 
     Private Sub ÜbersichtAnzeigenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÜbersichtAnzeigenToolStripMenuItem.Click
+        If Not IsNumeric(C1Suchresultat.Columns(0).Value) Then Exit Sub
         RaiseEvent Treffer_DoubleClicked(CInt(C1Suchresultat.Columns(0).Value))
 
     End Sub

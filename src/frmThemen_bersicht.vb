@@ -140,8 +140,9 @@ Public Class frmThemenübersicht
             Dim ThemaEntwicklung As New DB.ThemaEntwicklung
             Dim Kommunikation As New DB.Kommunikation
             Dim Thema As db.Thema
-            txtTitel.Text = C1Themen.Columns("Titel").Value
-            txtBeschreibung.Text = C1Themen.Columns("Beschreibung").Value
+            ' & "" shows an empty field for a null text.
+            txtTitel.Text = C1Themen.Columns("Titel").Value & ""
+            txtBeschreibung.Text = C1Themen.Columns("Beschreibung").Value & ""
             ' Gueltig_Ab may be DBNull after the 1900 replacement, which throws on assignment; the
             ' field is then cleared.
             Try
@@ -159,7 +160,7 @@ Public Class frmThemenübersicht
 
             txterstellt_am.Text = C1Themen.Columns("Erstellt_Am").Value
             txtmutiert_am.Text = C1Themen.Columns("mutiert_Am").Value
-            txtSuchbegriffe.Text = C1Themen.Columns("Suchbegriffe").Value
+            txtSuchbegriffe.Text = C1Themen.Columns("Suchbegriffe").Value & ""
             cbaktiv.Checked = C1Themen.Columns("Aktiv").Value = True
             Thema = New db.Thema
             Thema.cpMainConnectionProvider = conn
@@ -251,10 +252,10 @@ Public Class frmThemenübersicht
 
             ' Case-insensitive substring match on keywords, title and description. An empty search
             ' text matches every row with a non-empty field, because InStr returns 1 for an empty
-            ' search string.
-            If InStr(UCase(dr("Suchbegriffe")), UCase(tstxtsuche.Text)) > 0 Or _
-                  InStr(UCase(dr("Titel")), UCase(tstxtsuche.Text)) > 0 Or _
-                  InStr(UCase(dr("Beschreibung")), UCase(tstxtsuche.Text)) > 0 Then
+            ' search string. A null field counts as empty.
+            If InStr(UCase(dr("Suchbegriffe") & ""), UCase(tstxtsuche.Text)) > 0 Or _
+                  InStr(UCase(dr("Titel") & ""), UCase(tstxtsuche.Text)) > 0 Or _
+                  InStr(UCase(dr("Beschreibung") & ""), UCase(tstxtsuche.Text)) > 0 Then
                 ' Each match reselects the tree and the grid, so the selection ends on the last
                 ' matching topic.
                 TreeKategorien.SelectedNode = FindNode(TreeKategorien.Nodes, dr("kategorienr"), dr("Kategorienr"))

@@ -159,6 +159,11 @@ Public Class ThemenScreensTests
     <Fact>
     Public Sub Quick_search_selects_the_topic_by_button_and_Enter_and_the_clear_button_empties_it()
         Dim nr = Neues_Thema(6)
+        ' Its description is null: searched and shown as empty.
+        Dim t As New Thema
+        t.Get_Thema(nr)
+        t.sBeschreibung = SqlTypes.SqlString.Null
+        t.Save_Data()
         Dim main As New frmMain
         Dim frm = Uebersicht(main)
         Assert.Equal(100, frm.tstxtsuche.Width)
@@ -168,6 +173,8 @@ Public Class ThemenScreensTests
         Assert.Equal("6", frm.TreeKategorien.SelectedNode.Tag)
         Assert.Equal(nr, frm.C1Themen.Columns("ThemanNr").Value)
         Assert.Equal("Test " & nr, frm.txtTitel.Text)
+        Assert.Equal("", frm.txtBeschreibung.Text)
+        Assert.Equal("Wort" & nr & "x", frm.txtSuchbegriffe.Text)
 
         Kategorie_Waehlen(frm, 1)
         Ausloesen(frm.tstxtsuche.TextBox, "OnKeyDown", New KeyEventArgs(Keys.Return))
@@ -176,6 +183,7 @@ Public Class ThemenScreensTests
         frm.TSBtnFilterAufheben.PerformClick()
         Assert.Equal("", frm.tstxtsuche.Text)
         main.Close()
+        t.Delete(nr)
     End Sub
 
     <Fact>
@@ -212,6 +220,15 @@ Public Class ThemenScreensTests
         Assert.Equal(nr, neu.C1Themen.Columns("ThemanNr").Value)
         Assert.Equal("Test " & nr, neu.txtTitel.Text)
         Assert.Equal(-1, neu.cbboxRelevanzQUAVAREL.SelectedIndex)
+
+        ' Without a hit the menu items open nothing.
+        suche.txtSuchbegriff.Text = "kein" & nr & "treffer"
+        suche.btnSuche.PerformClick()
+        Dim offen = main.MdiChildren.Length
+        suche.AnzeigenToolStripMenuItem.PerformClick()
+        suche.AnzeigenInNeuemFensterToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(offen, main.MdiChildren.Length)
         main.Close()
     End Sub
 
