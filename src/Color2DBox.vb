@@ -50,6 +50,7 @@ Partial Public Class Color2DBox
             ' False keeps ColorChanged from firing when the colour is set from code.
             SetInternColor(value, False)
             'Farb-Muster löschen
+            If m_BMP IsNot Nothing Then m_BMP.Dispose()
             m_BMP = Nothing
             SetMarkerPosByColor()
             Invalidate()
@@ -61,6 +62,7 @@ Partial Public Class Color2DBox
             SetOriginHSL(value, m_DrawStyle)
             SetInternColor(value, False)
             'Farb-Muster löschen
+            If m_BMP IsNot Nothing Then m_BMP.Dispose()
             m_BMP = Nothing
             Invalidate()
         End Set
@@ -82,7 +84,7 @@ Partial Public Class Color2DBox
                 invCol = Color.Black
             End If
             ' A new pen is made only when the contrast colour flips, not on every drag step.
-            If m_MarkerPen.Color <> invCol Then m_MarkerPen = New Pen(invCol)
+            If m_MarkerPen.Color <> invCol Then m_MarkerPen.Dispose() : m_MarkerPen = New Pen(invCol)
             ' Fires only when EventsEnabled is set and the colour really changed.
             If EventsEnabled Then RaiseEvent ColorChanged(Me)
         End If
@@ -95,6 +97,7 @@ Partial Public Class Color2DBox
             m_BMP = New Bitmap(Width, Height, PixelFormat.Format32bppArgb)
             Dim g As Graphics = Graphics.FromImage(m_BMP)
             DrawBackGround(g)
+            g.Dispose()
         End If
         '2D-Farbbox zeichnen
         e.Graphics.DrawImage(m_BMP, New Rectangle(0, 0, Width, Height))
@@ -149,6 +152,7 @@ Partial Public Class Color2DBox
             ' Each one-pixel row gets its own brush matching the strip, so the gradient spans the
             ' inner width and the outer pixel ring is left for the border.
             g.FillRectangle(Gradient, New Rectangle(1, y + 1, Width - 2, 1))
+            Gradient.Dispose()
         Next
     End Sub
     Private Sub Draw_Style_Saturation(ByVal g As Graphics)  'Stil: : Sättigung
@@ -168,6 +172,7 @@ Partial Public Class Color2DBox
                                         colHSLe.ToRGB, _
                                         90, False)
             g.FillRectangle(Gradient, New Rectangle(x + 1, 1, 1, Height - 2))
+            Gradient.Dispose()
         Next
     End Sub
     Private Sub Draw_Style_Luminance(ByVal g As Graphics)   'Stil: : Helligkeit
@@ -186,6 +191,7 @@ Partial Public Class Color2DBox
                                         colHSLe.ToRGB, _
                                         90, False)
             g.FillRectangle(Gradient, New Rectangle(x + 1, 1, 1, Height - 2))
+            Gradient.Dispose()
         Next
     End Sub
     Private Sub Draw_Style_Red(ByVal g As Graphics) 'Stil: : Rot
@@ -199,6 +205,7 @@ Partial Public Class Color2DBox
                                                Color.FromArgb(b, r, 0), Color.FromArgb(b, r, 255), _
                                                                             0, False)
             g.FillRectangle(Gradient, New Rectangle(1, i + 1, Width - 2, 1))
+            Gradient.Dispose()
         Next
     End Sub
     Private Sub Draw_Style_Green(ByVal g As Graphics)   'Stil: : Grün
@@ -211,6 +218,7 @@ Partial Public Class Color2DBox
                                                Color.FromArgb(b, r, 0), Color.FromArgb(b, r, 255), _
                                                                             0, False)
             g.FillRectangle(Gradient, New Rectangle(1, i + 1, Width - 2, 1))
+            Gradient.Dispose()
         Next
     End Sub
     Private Sub Draw_Style_Blue(ByVal g As Graphics)    'Stil: : Blau
@@ -223,6 +231,7 @@ Partial Public Class Color2DBox
                                                Color.FromArgb(0, r, b), Color.FromArgb(255, r, b), _
                                                                             0, False)
             g.FillRectangle(Gradient, New Rectangle(1, i + 1, Width - 2, 1))
+            Gradient.Dispose()
         Next
     End Sub
 

@@ -21,6 +21,8 @@ Partial Public Class VerticalColorSlider
         m_SliderBrush = CType(Brushes.White, SolidBrush)
         m_Color = Color.Red
         m_DrawStyle = DrawStyles.Hue
+        ' The HSL styles pick colours from m_OriginHSL, so it starts from the default colour.
+        SetOriginHSL(m_Color, m_DrawStyle)
         ' The marker position depends on Height, so the size must be set first.
         SetMarkerPosByColor()
         SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.DoubleBuffer, True)
@@ -75,6 +77,7 @@ Partial Public Class VerticalColorSlider
             m_BMP = New Bitmap(Me.Width, Me.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Dim g As Graphics = Graphics.FromImage(m_BMP)
             DrawBackGround(g)
+            g.Dispose()
         End If
         e.Graphics.DrawImage(m_BMP, New Rectangle(0, 0, Me.Width, Me.Height))
         ControlPaint.DrawVisualStyleBorder(e.Graphics, New Rectangle(10, 3, Me.Width - 21, Me.Height - 7))
