@@ -78,9 +78,10 @@ Public Class frmSuche
 
             For Each row As DataRow In SuchData.Rows
                 ' This is a case-insensitive substring match on title, keywords or description.
-                ' SuchData must be set beforehand and must have these columns.
-                If InStr(UCase(row("Titel")), UCase(txtSuchbegriff.Text)) > 0 Or InStr(UCase(row("Suchbegriffe")), UCase(txtSuchbegriff.Text)) > 0 Or _
-            InStr(UCase(row("Beschreibung")), UCase(txtSuchbegriff.Text)) > 0 Then
+                ' SuchData must be set beforehand and must have these columns. A null field counts as
+                ' empty.
+                If InStr(UCase(row("Titel") & ""), UCase(txtSuchbegriff.Text)) > 0 Or InStr(UCase(row("Suchbegriffe") & ""), UCase(txtSuchbegriff.Text)) > 0 Or _
+            InStr(UCase(row("Beschreibung") & ""), UCase(txtSuchbegriff.Text)) > 0 Then
 
                     Dim neueZeile As DataRow
                     neueZeile = dt.NewRow

@@ -179,6 +179,10 @@ Public Class ThemenScreensTests
         Kategorie_Waehlen(frm, 1)
         Ausloesen(frm.tstxtsuche.TextBox, "OnKeyDown", New KeyEventArgs(Keys.Return))
         Assert.Equal(nr, frm.C1Themen.Columns("ThemanNr").Value)
+        frm.ToolStripButton2.PerformClick()
+        Application.DoEvents()
+        Dim suche = main.MdiChildren.OfType(Of frmSuche).Single()
+        Assert.Equal("Test " & nr, Assert.Single(CType(suche.C1Suchresultat.DataSource, DataTable).Select())("Bezeichnung"))
 
         frm.TSBtnFilterAufheben.PerformClick()
         Assert.Equal("", frm.tstxtsuche.Text)
