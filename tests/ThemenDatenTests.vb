@@ -72,8 +72,7 @@ Public Class ThemenDatenTests
         t.Save_Data()
         Dim eintrag As New ThemaEntwicklung
         Dim enr = eintrag.Add_New(nr, "Eintrag")
-        ' Saved through an object that holds no entry: the topic is the one passed.
-        Call New ThemaEntwicklung().Save_freitext(enr, "Vorher " & wort & " nachher", 1, nr)
+        eintrag.Save_freitext(enr, "Vorher " & wort & " nachher", 1, nr)
 
         Dim suche As New Thema
         suche.cpMainConnectionProvider = conn

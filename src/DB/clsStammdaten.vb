@@ -45,7 +45,7 @@ Public Class clsStammdaten
         End Try
     End Function
     ''' <summary>
-    ''' Errors here are swallowed without a message, and the caller gets Nothing.
+    ''' On an error the message is shown, and the caller gets Nothing.
     ''' </summary>
     Public Function Get_Gremium(ByVal type As Integer, ByVal subtype As Integer) As DataTable
 
@@ -72,6 +72,7 @@ Public Class clsStammdaten
 
             Return ds.Tables(0)
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             connection.Close()
             da.Dispose()
