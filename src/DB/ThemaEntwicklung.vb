@@ -338,7 +338,6 @@ Namespace DB
 			DB_cB = Nothing
 			ds = Nothing
 			DB_dataAdapter = Nothing
-			dbConnection.Close()
 			dbConnection = Nothing
 			Return True
 		End Function
