@@ -17,13 +17,6 @@ Public Class KernbotschaftenTests
         Return frm
     End Function
 
-    ''' <summary>
-    ''' Raises an event of a control as a user's action does, through its protected On... method.
-    ''' </summary>
-    Private Sub Ausloesen(ByVal ctrl As Control, ByVal methode As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(methode, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctrl, {e})
-    End Sub
-
     Private Sub Klicken(ByVal ctrl As Control)
         Ausloesen(ctrl, "OnClick", EventArgs.Empty)
     End Sub
@@ -54,10 +47,6 @@ Public Class KernbotschaftenTests
 
     Private Function Artikel(ByVal frm As frmKB_Presentation) As Integer()
         Return Zeilen(frm).Select(Function(r) CInt(r("Artikelnr"))).Distinct().OrderBy(Function(n) n).ToArray()
-    End Function
-
-    Private Function Geaendert(ByVal frm As frmKernbotschaft) As Boolean
-        Return GetType(frmKernbotschaft).GetField("FormDataChanged", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
     End Function
 
     Private Function Userlog() As DataTable
@@ -212,9 +201,9 @@ Public Class KernbotschaftenTests
         Dim frm As New frmKernbotschaft(0, True)
         Dim nr = frm.Artikelnr
         frm.Show()
-        Assert.False(Geaendert(frm))
+        Assert.False(Feld(frm, "FormDataChanged"))
         frm.rbReaktiveBotschaft.Checked = True
-        Assert.True(Geaendert(frm))
+        Assert.True(Feld(frm, "FormDataChanged"))
         frm.txtTitel.Text = "Test " & nr
         frm.txtArtikel.Text = "Testbotschaft " & nr
         frm.clbAbsender.SetItemChecked(frm.clbAbsender.Items.IndexOf("Kommunikation"), True)
@@ -233,9 +222,9 @@ Public Class KernbotschaftenTests
         frm.Show()
         Assert.Equal("Test " & nr, frm.txtTitel.Text)
         Assert.Equal({"Kommunikation"}, frm.clbAbsender.CheckedItems.Cast(Of String))
-        Assert.False(Geaendert(frm))
+        Assert.False(Feld(frm, "FormDataChanged"))
         frm.clbAbsender.SetItemChecked(frm.clbAbsender.Items.IndexOf("Kommunikation"), False)
-        Assert.True(Geaendert(frm))
+        Assert.True(Feld(frm, "FormDataChanged"))
         Dim ab = frm.dtGueltigAb.Value
         frm.txtGueltigab.Text = "1"
         Ausloesen(frm.dtGueltigAb, "OnEnter", EventArgs.Empty)

@@ -22,6 +22,20 @@ Public Module TestDb
     End Sub
 
     ''' <summary>
+    ''' Raises an event of a control as a user's action does, through its protected On... method.
+    ''' </summary>
+    Public Sub Ausloesen(ByVal ctrl As Control, ByVal methode As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(methode, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctrl, {e})
+    End Sub
+
+    ''' <summary>
+    ''' The value of a private field of a form or control.
+    ''' </summary>
+    Public Function Feld(ByVal obj As Object, ByVal name As String) As Object
+        Return obj.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(obj)
+    End Function
+
+    ''' <summary>
     ''' Runs the action with the program's connection string pointing at a port of this machine
     ''' where no database listens.
     ''' </summary>

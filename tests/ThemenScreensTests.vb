@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Themenmanagement.DB
 Imports Themenmanagement.QUAVAREL.VV.Vertrag
 
@@ -23,14 +22,6 @@ Public Class ThemenScreensTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Threading.Thread.CurrentThread.CurrentCulture = Kultur
     End Sub
-
-    Private Sub Ausloesen(ByVal ctrl As Control, ByVal methode As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(methode, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctrl, {e})
-    End Sub
-
-    Private Function Feld(ByVal obj As Object, ByVal name As String) As Object
-        Return obj.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obj)
-    End Function
 
     ''' <summary>
     ''' A saved topic of its own with the keyword "Wort&lt;nr&gt;x", which no other topic contains.
