@@ -43,7 +43,6 @@ Public Class HSLColor
             LoVal = Col.B
         End If
         Dim colDelta As Integer = HiVal - LoVal
-        Dim DblDelta As Integer = HiVal + LoVal
         Dim AnglePerDelta As Double
         Me.Lightness = HiVal / 255
         ' Black keeps saturation 0, and a grey keeps AnglePerDelta at 0, so its hue comes out 0.
