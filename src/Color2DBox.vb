@@ -195,40 +195,40 @@ Partial Public Class Color2DBox
         Next
     End Sub
     Private Sub Draw_Style_Red(ByVal g As Graphics) 'Stil: : Rot
-        Dim r As Integer
+        Dim green As Integer
         Dim Gradient As LinearGradientBrush
-        Dim b As Integer = m_Color.R
+        Dim red As Integer = m_Color.R
         For i As Integer = 0 To Height - 3
             ' CInt rounds half to even: with Height 102, i = 50 gives 127.5, stored as 128.
-            r = CInt(255 - 255 * i / (Height - 2))
+            green = CInt(255 - 255 * i / (Height - 2))
             Gradient = New LinearGradientBrush(New Rectangle(1, 1, Width - 2, 1), _
-                                               Color.FromArgb(b, r, 0), Color.FromArgb(b, r, 255), _
+                                               Color.FromArgb(red, green, 0), Color.FromArgb(red, green, 255), _
                                                                             0, False)
             g.FillRectangle(Gradient, New Rectangle(1, i + 1, Width - 2, 1))
             Gradient.Dispose()
         Next
     End Sub
     Private Sub Draw_Style_Green(ByVal g As Graphics)   'Stil: : Grün
-        Dim b As Integer
+        Dim red As Integer
         Dim Gradient As LinearGradientBrush
-        Dim r As Integer = m_Color.G
+        Dim green As Integer = m_Color.G
         For i As Integer = 0 To Height - 3
-            b = CInt(255 - 255 * i / (Height - 2))
+            red = CInt(255 - 255 * i / (Height - 2))
             Gradient = New LinearGradientBrush(New Rectangle(1, 1, Width - 2, 1), _
-                                               Color.FromArgb(b, r, 0), Color.FromArgb(b, r, 255), _
+                                               Color.FromArgb(red, green, 0), Color.FromArgb(red, green, 255), _
                                                                             0, False)
             g.FillRectangle(Gradient, New Rectangle(1, i + 1, Width - 2, 1))
             Gradient.Dispose()
         Next
     End Sub
     Private Sub Draw_Style_Blue(ByVal g As Graphics)    'Stil: : Blau
-        Dim r As Integer
+        Dim green As Integer
         Dim Gradient As LinearGradientBrush
-        Dim b As Integer = m_Color.B
+        Dim blue As Integer = m_Color.B
         For i As Integer = 0 To Height - 3
-            r = CInt(255 - 255 * i / (Height - 2))
+            green = CInt(255 - 255 * i / (Height - 2))
             Gradient = New LinearGradientBrush(New Rectangle(1, 1, Width - 2, 1), _
-                                               Color.FromArgb(0, r, b), Color.FromArgb(255, r, b), _
+                                               Color.FromArgb(0, green, blue), Color.FromArgb(255, green, blue), _
                                                                             0, False)
             g.FillRectangle(Gradient, New Rectangle(1, i + 1, Width - 2, 1))
             Gradient.Dispose()
