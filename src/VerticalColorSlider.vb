@@ -98,7 +98,7 @@ Partial Public Class VerticalColorSlider
         Select Case m_DrawStyle
             Case DrawStyles.Hue : Draw_Style_Hue(g)
             Case DrawStyles.Saturation : Draw_Style_Saturation(g)
-            Case DrawStyles.Luminance : Draw_Style_Luminance(g)
+            Case DrawStyles.Brightness : Draw_Style_Luminance(g)
             Case DrawStyles.Red : Draw_Style_Red(g)
             Case DrawStyles.Green : Draw_Style_Green(g)
             Case DrawStyles.Blue : Draw_Style_Blue(g)
@@ -185,7 +185,7 @@ Partial Public Class VerticalColorSlider
             Case DrawStyles.Saturation
                 HSL = New HSLColor(m_Color)
                 m_MarkerY = Me.Height - 8 - CInt(Math.Round((Me.Height - 8) * HSL.Saturation))
-            Case DrawStyles.Luminance
+            Case DrawStyles.Brightness
                 HSL = New HSLColor(m_Color)
                 m_MarkerY = Me.Height - 8 - CInt(Math.Round((Me.Height - 8) * HSL.Lightness))
             Case DrawStyles.Red
@@ -213,7 +213,7 @@ Partial Public Class VerticalColorSlider
                 Dim HSL As New HSLColor(m_OriginHSL)
                 HSL.Saturation = 1.0 - (m_MarkerY / (Me.Height - 9))
                 C = HSL.ToRGB
-            Case DrawStyles.Luminance
+            Case DrawStyles.Brightness
                 Dim HSL As New HSLColor(m_OriginHSL)
                 HSL.Lightness = 1.0 - (m_MarkerY / (Me.Height - 9))
                 C = HSL.ToRGB
