@@ -26,7 +26,7 @@ Partial Class AdobeColorPicker
         Me.VerticalColorSlider1 = New Themenmanagement.VerticalColorSlider
         Me.RadioButtonHue = New System.Windows.Forms.RadioButton
         Me.RadioButtonSat = New System.Windows.Forms.RadioButton
-        Me.RadioButtonBlack = New System.Windows.Forms.RadioButton
+        Me.RadioButtonBrightness = New System.Windows.Forms.RadioButton
         Me.RadioButtonRed = New System.Windows.Forms.RadioButton
         Me.RadioButtonGreen = New System.Windows.Forms.RadioButton
         Me.RadioButtonBlue = New System.Windows.Forms.RadioButton
@@ -68,13 +68,13 @@ Partial Class AdobeColorPicker
         Me.RadioButtonSat.TabIndex = 93
         Me.RadioButtonSat.Text = "S"
         '
-        'RadioButtonBlack
+        'RadioButtonBrightness
         '
-        Me.RadioButtonBlack.Location = New System.Drawing.Point(313, 84)
-        Me.RadioButtonBlack.Name = "RadioButtonBlack"
-        Me.RadioButtonBlack.Size = New System.Drawing.Size(37, 17)
-        Me.RadioButtonBlack.TabIndex = 94
-        Me.RadioButtonBlack.Text = "B"
+        Me.RadioButtonBrightness.Location = New System.Drawing.Point(313, 84)
+        Me.RadioButtonBrightness.Name = "RadioButtonBrightness"
+        Me.RadioButtonBrightness.Size = New System.Drawing.Size(37, 17)
+        Me.RadioButtonBrightness.TabIndex = 94
+        Me.RadioButtonBrightness.Text = "B"
         '
         'RadioButtonRed
         '
@@ -106,7 +106,7 @@ Partial Class AdobeColorPicker
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.RadioButtonHue)
         Me.Controls.Add(Me.RadioButtonSat)
-        Me.Controls.Add(Me.RadioButtonBlack)
+        Me.Controls.Add(Me.RadioButtonBrightness)
         Me.Controls.Add(Me.RadioButtonRed)
         Me.Controls.Add(Me.RadioButtonGreen)
         Me.Controls.Add(Me.RadioButtonBlue)
@@ -121,7 +121,7 @@ Partial Class AdobeColorPicker
     Friend WithEvents VerticalColorSlider1 As VerticalColorSlider
     Private WithEvents RadioButtonHue As System.Windows.Forms.RadioButton
     Private WithEvents RadioButtonSat As System.Windows.Forms.RadioButton
-    Private WithEvents RadioButtonBlack As System.Windows.Forms.RadioButton
+    Private WithEvents RadioButtonBrightness As System.Windows.Forms.RadioButton
     Private WithEvents RadioButtonRed As System.Windows.Forms.RadioButton
     Private WithEvents RadioButtonGreen As System.Windows.Forms.RadioButton
     Private WithEvents RadioButtonBlue As System.Windows.Forms.RadioButton

@@ -74,7 +74,7 @@ Public Class AdobeColorPicker
                     Case DrawStyles.Saturation
                         RadioButtonSat.Checked = True
                     Case DrawStyles.Brightness
-                        RadioButtonBlack.Checked = True
+                        RadioButtonBrightness.Checked = True
                     Case DrawStyles.Red
                         RadioButtonRed.Checked = True
                     Case DrawStyles.Green
@@ -119,7 +119,7 @@ Public Class AdobeColorPicker
     ''' current checked state is read instead of the sender, and the m_DrawStyle check turns the
     ''' second call into a no-op.
     ''' </summary>
-    Private Sub RadioButton_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButtonBlack.CheckedChanged, RadioButtonBlue.CheckedChanged, RadioButtonGreen.CheckedChanged, RadioButtonHue.CheckedChanged, RadioButtonRed.CheckedChanged, RadioButtonSat.CheckedChanged
+    Private Sub RadioButton_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButtonBrightness.CheckedChanged, RadioButtonBlue.CheckedChanged, RadioButtonGreen.CheckedChanged, RadioButtonHue.CheckedChanged, RadioButtonRed.CheckedChanged, RadioButtonSat.CheckedChanged
         Dim DS As DrawStyles
         If m_Init Then Exit Sub
 
@@ -127,7 +127,7 @@ Public Class AdobeColorPicker
             DS = DrawStyles.Hue
         ElseIf RadioButtonSat.Checked Then
             DS = DrawStyles.Saturation
-        ElseIf RadioButtonBlack.Checked Then
+        ElseIf RadioButtonBrightness.Checked Then
             DS = DrawStyles.Brightness
         ElseIf RadioButtonRed.Checked Then
             DS = DrawStyles.Red
