@@ -35,7 +35,7 @@ Function ApplicationPath() As String
     Return Path.GetDirectoryName([System].Reflection.Assembly.GetEntryAssembly.Location) & "\"
 End Function
 
-Public WithEvents MyEventHanlder As New Themenmanagement.MyGenericEventHandler
+Public WithEvents MyEventHandler As New Themenmanagement.MyGenericEventHandler
 #End Region
 End Module
 

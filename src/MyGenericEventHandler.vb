@@ -1,5 +1,5 @@
 ''' <summary>
-''' The program-wide event hub (Globals.MyEventHanlder): forms raise through it what other open
+''' The program-wide event hub (Globals.MyEventHandler): forms raise through it what other open
 ''' forms react to.
 ''' </summary>
 Public Class MyGenericEventHandler

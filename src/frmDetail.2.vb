@@ -24,7 +24,7 @@ Partial Public Class frmDetail
     Dim Aktuelles_Thema As Integer = 0
     Public Anzeige As Boolean = False
     Public Neuer_Datensatz As Boolean = False
-    Private WithEvents evh As MyGenericEventHandler = Globals.MyEventHanlder
+    Private WithEvents evh As MyGenericEventHandler = Globals.MyEventHandler
     Dim On_Load As Boolean = False
     Dim ThemaEntwicklung As New ThemaEntwicklung
     Dim Aktuelle_ThemaEntwicklung As Integer = 0

@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 ''' <summary>
 ''' Shows one task (Pendenz) of a topic: title, text, Termin, state and active. OK saves and
 ''' closes, Abbrechen closes without saving; read-only shows the task without letting it change.
-''' Closing raises Globals.MyEventHanlder.PendenzClosed.
+''' Closing raises Globals.MyEventHandler.PendenzClosed.
 ''' </summary>
 Public Class frmPendenz
     Inherits Form
@@ -99,6 +99,6 @@ Public Class frmPendenz
     End Sub
 
     Private Sub frmPendenz_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        Globals.MyEventHanlder.PendenzClosed()
+        Globals.MyEventHandler.PendenzClosed()
     End Sub
 End Class

@@ -12,7 +12,7 @@ Public Class frmThemenübersicht
     Dim FoundItem As Integer = 0
     Dim iKeyValue As Integer = 0
     WithEvents fsuche As frmSuche
-    WithEvents evh As MyGenericEventHandler = MyEventHanlder
+    WithEvents evh As MyGenericEventHandler = MyEventHandler
     Dim issuerelevanztkb As New DataTable
     Dim issuerelevanztkbveraenderung As New DataTable
     Dim Stammdaten As New DB.clsStammdaten

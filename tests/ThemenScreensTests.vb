@@ -462,7 +462,7 @@ Public Class ThemenScreensTests
         Dim pendenz = New clsPendenz().Add_New(nr)
         Dim geschlossen = 0
         Dim zaehlen As MyGenericEventHandler.Pendenz_ClosedEventHandler = Sub() geschlossen += 1
-        AddHandler Globals.MyEventHanlder.Pendenz_Closed, zaehlen
+        AddHandler Globals.MyEventHandler.Pendenz_Closed, zaehlen
         Try
             Dim f As New frmPendenz(pendenz, nr, False, False)
             f.Show()
@@ -492,7 +492,7 @@ Public Class ThemenScreensTests
             Assert.True(f.IsDisposed)
             Assert.Equal(2, geschlossen)
         Finally
-            RemoveHandler Globals.MyEventHanlder.Pendenz_Closed, zaehlen
+            RemoveHandler Globals.MyEventHandler.Pendenz_Closed, zaehlen
         End Try
     End Sub
 

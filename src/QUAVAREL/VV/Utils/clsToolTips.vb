@@ -17,7 +17,7 @@ Public Class clsToolTips
     Private connection As New SqlClient.SqlConnection
     Private da As New SqlClient.SqlDataAdapter("", connection)
     Private l As New List(Of Control)
-    Private WithEvents evh As MyGenericEventHandler = Globals.MyEventHanlder
+    Private WithEvents evh As MyGenericEventHandler = Globals.MyEventHandler
 
 
     ''' <summary>
