@@ -6,7 +6,7 @@ Namespace DB
 ''' the "Kommunikationauspraegung" entry of the key table.
 ''' </summary>
 Public Class Auspraegung
-    Inherits Themenmanagement.db.clsKommunkationAuspraegung
+    Inherits Themenmanagement.db.clsKommunikationAuspraegung
 
     Public daten As New DataTable
     Public Neuer_Datensatz As Boolean = False

@@ -24,11 +24,11 @@ Public Class Kategorie
             ' DataSet at a time, and the relation below needs both columns in one set.
             Dim ods As New DataSet
             ods.Tables.Add(oTable.Copy)
-            If Not ods.Relations.Contains("SelfRefenceRelation") Then
+            If Not ods.Relations.Contains("SelfReferenceRelation") Then
                 ' This relation is what GetChildRows follows. Created this way it also adds a
                 ' unique constraint on id, so every category id must occur only once.
                 ods.Relations.Add( _
-                            "SelfRefenceRelation", _
+                            "SelfReferenceRelation", _
                             ods.Tables(0).Columns("id"), _
                             ods.Tables(0).Columns("Parentid"))
             End If
@@ -100,7 +100,7 @@ Public Class Kategorie
     ''' </summary>
     Private Sub RecursivelyLoadTree(ByVal oDataRow As DataRow, _
                                     ByRef oNode As TreeNode)
-        Dim oChildRows() As DataRow = oDataRow.GetChildRows("SelfRefenceRelation")
+        Dim oChildRows() As DataRow = oDataRow.GetChildRows("SelfReferenceRelation")
         Dim oRow As DataRow
         Dim oChildNode As TreeNode
         For Each oRow In oChildRows

@@ -7,7 +7,7 @@ Namespace DB
     ''' One variant (Ausprägung) of a communication entry, moved through the
     ''' pr_Kommunikationauspraegung procedures. Only iKommunikationAuspraegungNr refuses NULL.
     ''' </summary>
-    Public Class clsKommunkationAuspraegung
+    Public Class clsKommunikationAuspraegung
         Inherits clsDBInteractionBase
 
         Private m_iKommunikationAuspraegungNr As SqlInt32
@@ -45,7 +45,7 @@ Namespace DB
                 scmCommand.Parameters.Add("@daMutiert_am", SqlDbType.DateTime, 8).Value = daMutiert_am
                 scmCommand.Parameters.Add("@iMutierer", SqlDbType.Int, 4).Value = iMutierer
             End If
-            Return Prozedur_Ausfuehren(scmCommand, "clsKommunkationAuspraegung::" & sMethode)
+            Return Prozedur_Ausfuehren(scmCommand, "clsKommunikationAuspraegung::" & sMethode)
         End Function
 
         ''' <summary>
@@ -56,7 +56,7 @@ Namespace DB
             Dim scmCommand As New SqlCommand("pr_Kommunikationauspraegung_SelectOne")
             scmCommand.Parameters.Add("@iKommunikationAuspraegungNr", SqlDbType.Int, 4).Value = m_iKommunikationAuspraegungNr
             Dim dtReturn As New DataTable("Kommunikationauspraegung")
-            Prozedur_Ausfuehren(scmCommand, "clsKommunkationAuspraegung::SelectOne", dtReturn, AddressOf Felder_Laden)
+            Prozedur_Ausfuehren(scmCommand, "clsKommunikationAuspraegung::SelectOne", dtReturn, AddressOf Felder_Laden)
             Return dtReturn
         End Function
 
