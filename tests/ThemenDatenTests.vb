@@ -210,7 +210,7 @@ Public Class ThemenDatenTests
         a.Save_Data()
         Assert.Equal("Langfassung", k.Get_Auspraegungen(knr).Rows(1)("Bezeichnung"))
 
-        a.Delete_themaEntwicklung(erste)
+        a.Delete_Auspraegung(erste)
         Assert.Equal(1, k.Get_Auspraegungen(knr).Rows.Count)
         k.Delete_Kommunikation(knr)
         k.Get_Eintraege(tree, nr)
@@ -308,7 +308,7 @@ Public Class ThemenDatenTests
         Dim akopie = a.Create_Copy(anr)
         Assert.NotEqual(anr, akopie)
         Assert.Equal(2, k.Get_Auspraegungen(knr).Rows.Count)
-        a.Delete_themaEntwicklung(akopie)
+        a.Delete_Auspraegung(akopie)
         Assert.Equal(1, k.Get_Auspraegungen(knr).Rows.Count)
         gelesen.Get_Kommunikationauspraegung(akopie)
         Assert.False(gelesen.bAktiv.Value)

@@ -101,7 +101,7 @@ Public Class Auspraegung
     ''' Soft delete of the variant: bAktiv is cleared and saved, and the row remains. Delete removes
     ''' it.
     ''' </summary>
-    Public Function Delete_themaEntwicklung(Optional ByVal Basenr As Integer = 0) As Integer
+    Public Function Delete_Auspraegung(Optional ByVal Basenr As Integer = 0) As Integer
         If Basenr <> 0 Then
             Get_Kommunikationauspraegung(Basenr)
         End If

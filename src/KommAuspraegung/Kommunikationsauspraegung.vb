@@ -82,7 +82,7 @@ Public Class Kommunikationsauspraegung
     ''' Soft delete: the variant stays, inactive.
     ''' </summary>
     Public Sub Delete()
-        Auspraegung.Delete_themaEntwicklung(KommunikationAuspraegungnr)
+        Auspraegung.Delete_Auspraegung(KommunikationAuspraegungnr)
     End Sub
 
     Private Sub ShuEditor_RTFText_Changed() Handles ShuEditor.RTFText_Changed
