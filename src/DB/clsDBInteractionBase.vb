@@ -89,7 +89,7 @@ Namespace DB
                     End Using
                 End If
                 m_iErrorCode = New SqlInt32(CInt(scmCommand.Parameters("@iErrorCode").Value))
-                If m_iErrorCode.Equals(New SqlInt32(0)) = False Then
+                If m_iErrorCode.Equals(New SqlInt32(LLBLError.AllOk)) = False Then
                     Throw New Exception("Stored Procedure '" & sProzedur & "' reported the ErrorCode: " + m_iErrorCode.ToString())
                 End If
                 If Laden IsNot Nothing AndAlso dtReturn.Rows.Count > 0 Then Laden(dtReturn.Rows(0))
