@@ -10,7 +10,7 @@ Public Class clsKB
     Public ROlle As New DataTable
 
     Public Absender_Artikel As DataTable
-    Public Anspuchgruppe_Artikel As DataTable
+    Public Anspruchsgruppe_Artikel As DataTable
     Public Themengruppe_Artikel As DataTable
 
     Public Parameter As DataTable
@@ -249,7 +249,7 @@ Public Class clsKB
     End Function
 
     ''' <summary>
-    ''' Fills Absender_Artikel, Anspuchgruppe_Artikel and Themengruppe_Artikel for one article.
+    ''' Fills Absender_Artikel, Anspruchsgruppe_Artikel and Themengruppe_Artikel for one article.
     ''' </summary>
     Public Function Get_Beziehungen(ByVal artikelnr As Integer)
         Get_Beziehungen(1, artikelnr)
@@ -286,7 +286,7 @@ Public Class clsKB
                 Absender_Artikel = dg.Tables(0).Copy
             End If
             If typ = 2 Then
-                Anspuchgruppe_Artikel = dg.Tables(0).Copy
+                Anspruchsgruppe_Artikel = dg.Tables(0).Copy
             End If
             If typ = 3 Then
                 Themengruppe_Artikel = dg.Tables(0).Copy
@@ -379,10 +379,10 @@ Public Class clsKB
     ''' "@", and splits it on "@". Segments starting with A, B or C go to the sender, stakeholder
     ''' group and topic group collections.
     ''' </summary>
-    Public Function Get_Rollenparameter(ByVal Rollenr As Integer, ByRef ColAbsender As Collection, ByRef ColAnspruchsgrupe As Collection, ByRef ColThemengruppe As Collection)
+    Public Function Get_Rollenparameter(ByVal Rollenr As Integer, ByRef ColAbsender As Collection, ByRef ColAnspruchsgruppe As Collection, ByRef ColThemengruppe As Collection)
         Try
             ColAbsender.Clear()
-            ColAnspruchsgrupe.Clear()
+            ColAnspruchsgruppe.Clear()
             ColThemengruppe.Clear()
 
             ' Trim leaves the text unchanged for an Integer; e.g. role 5 gives "R:5@", which "R:50@"
@@ -426,7 +426,7 @@ Public Class clsKB
 
                         Dim arr2() As String = Split(search, ";")
                         For rw2 = 0 To arr2.Length - 1
-                            If arr2(rw2) <> "" Then ColAnspruchsgrupe.Add(arr2(rw2))
+                            If arr2(rw2) <> "" Then ColAnspruchsgruppe.Add(arr2(rw2))
                         Next
 
                     Case "C"

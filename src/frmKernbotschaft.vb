@@ -100,7 +100,7 @@ Public Class frmKernbotschaft
         clbAnspruchsgruppe.Items.Clear()
         For Each row_anspruchsgruppe In kb.Anspruchsgruppe.Rows
             datensatz_vorhanden = False
-            For Each row_artikel_anspruchsgruppe In kb.Anspuchgruppe_Artikel.Rows
+            For Each row_artikel_anspruchsgruppe In kb.Anspruchsgruppe_Artikel.Rows
                 If row_artikel_anspruchsgruppe("anspruchgruppenr") = row_anspruchsgruppe("anspruchgruppenr") Then
                     datensatz_vorhanden = True
                     Exit For
@@ -503,7 +503,7 @@ Public Class frmKernbotschaft
             If clbAnspruchsgruppe.GetItemChecked(i) Then
                 Dim datensatz_ist_schon_vorhanden As Boolean = False
                 ' datensatzvorhanden prüfen
-                For Each rowArtikelanspruchsgruppe As DataRow In kb.Anspuchgruppe_Artikel.Rows
+                For Each rowArtikelanspruchsgruppe As DataRow In kb.Anspruchsgruppe_Artikel.Rows
                     If rowArtikelanspruchsgruppe("Bezeichnung") = clbAnspruchsgruppe.Items(i) Then
                         kb.Update_Beziehungen(Artikelnr, rowArtikelanspruchsgruppe("Anspruchgruppenr"), 1, Globals.clsmitarbeiter.iMitarbeiternr.Value, 2)
                         datensatz_ist_schon_vorhanden = True
@@ -524,7 +524,7 @@ Public Class frmKernbotschaft
 
         For i = 0 To clbAnspruchsgruppe.Items.Count - 1
             If Not clbAnspruchsgruppe.GetItemChecked(i) Then
-                For Each rowArtikelanspruchsgruppe As DataRow In kb.Anspuchgruppe_Artikel.Rows
+                For Each rowArtikelanspruchsgruppe As DataRow In kb.Anspruchsgruppe_Artikel.Rows
                     If rowArtikelanspruchsgruppe("Bezeichnung") = clbAnspruchsgruppe.Items(i) Then
                         kb.Update_Beziehungen(Artikelnr, rowArtikelanspruchsgruppe("Anspruchgruppenr"), 0, Globals.clsmitarbeiter.iMitarbeiternr.Value, 2)
                     End If
