@@ -261,7 +261,7 @@ Public Class frmKB_Presentation
 
 
 
-        Dim colrollenr As New Collection
+        Dim colabsendernr As New Collection
         Dim colanspruchsgruppenr As New Collection
         Dim colthemengruppenr As New Collection
 
@@ -269,16 +269,16 @@ Public Class frmKB_Presentation
         ' Collections are 1-based, hence the loops from 1 to Count. Exit For stops at the first
         ' matching tile.
         Dim iCurrentRolle As Integer = kb.Get_CurrentRolle(CInt(clsmitarbeiter.iMitarbeiternr))
-        kb.Get_Rollenparameter(iCurrentRolle, colrollenr, colanspruchsgruppenr, colthemengruppenr)
+        kb.Get_Rollenparameter(iCurrentRolle, colabsendernr, colanspruchsgruppenr, colthemengruppenr)
 
         'Absenderstack aktivieren
         Dim v As Integer
-        For v = 1 To colrollenr.Count
+        For v = 1 To colabsendernr.Count
             Dim tile As TextImageTile
             For Each ctrl As Control In TileFlowStackAbsender.Controls
                 tile = CType(ctrl, TextImageTile)
 
-                If tile.Tag = colrollenr(v) Then
+                If tile.Tag = colabsendernr(v) Then
                     tile.Selected = True
                     Exit For
                 End If

@@ -87,7 +87,7 @@ Public Class frm_KBParam
     End Sub
 
     Private Sub LBRolle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LBRolle.SelectedIndexChanged
-        Dim roollerow As Object
+        Dim rollerow As Object
         Dim absenderrow As DataRow
         Dim anspruchsgrupperow As DataRow
         Dim themengruppenrow As DataRow
@@ -95,12 +95,12 @@ Public Class frm_KBParam
         Dim i As Integer
         Dim k As Integer
         Try
-            For Each roollerow In kb.ROlle.Rows
+            For Each rollerow In kb.ROlle.Rows
                 ' Roles are matched by name, and the loop does not stop at the first hit, so with
                 ' duplicate names the last matching row decides RolleNr and the ticks.
-                If roollerow("Bezeichnung") = LBRolle.SelectedItem Then
-                    RolleNr = roollerow("RolleNr")
-                    kb.Get_Rollenparameter(roollerow("RolleNr"), col1, col2, col3)
+                If rollerow("Bezeichnung") = LBRolle.SelectedItem Then
+                    RolleNr = rollerow("RolleNr")
+                    kb.Get_Rollenparameter(rollerow("RolleNr"), col1, col2, col3)
                     ' Clear every tick first so nothing from the previously picked role stays set.
                     For i = 0 To clbAbsender.Items.Count - 1
                         clbAbsender.SetItemChecked(i, False)
@@ -176,7 +176,7 @@ Public Class frm_KBParam
     End Sub
 
     Private Sub BtnSpeichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSpeichern.Click
-        Dim RolleID As Integer
+        Dim KBParameternr As Integer
         Dim Rollenparameter As String
         Dim i As Integer
         Dim absenderrow As DataRow
@@ -184,7 +184,7 @@ Public Class frm_KBParam
         Dim themengruppenrow As DataRow
 
         If RolleNr = 0 Then Exit Sub
-        RolleID = kb.Check_Rollenparameter(RolleNr)
+        KBParameternr = kb.Check_Rollenparameter(RolleNr)
         ' Worked example: role 5 with senders 3 and 7, stakeholder group 2 and topic group 4 gives
         ' "R:5@A:3;7@B:2@C:4".
         Rollenparameter = "R:" + RolleNr.ToString.Trim + "@A:"
@@ -232,7 +232,7 @@ Public Class frm_KBParam
         Next
 
         Rollenparameter = Rollenparameter.TrimEnd(";")
-        kb.Save_Rollenparameter(RolleID, Rollenparameter)
+        kb.Save_Rollenparameter(KBParameternr, Rollenparameter)
         ' Reloads the parameters, so picking the role again and the next save see this row.
         kb.Get_Stammdaten()
 
