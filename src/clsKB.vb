@@ -148,7 +148,7 @@ Public Class clsKB
     ''' <summary>
     ''' Soft delete: the row stays and only bAktiv is cleared. Delete below removes the row instead.
     ''' </summary>
-    Public Function Delete_Thema(Optional ByVal Basenr As Integer = 0) As Integer
+    Public Function Delete_Artikel(Optional ByVal Basenr As Integer = 0) As Integer
         If Basenr <> 0 Then
             Get_Artikel(Basenr)
         End If

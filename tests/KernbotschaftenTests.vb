@@ -365,7 +365,7 @@ Public Class KernbotschaftenTests
         Assert.Equal("Strategie 2030", kopie.sBezeichnung.Value)
         Assert.True(kopie.bAktiv.Value)
 
-        kb.Delete_Thema(nr)
+        kb.Delete_Artikel(nr)
         Assert.False(kb.Neuer_Datensatz)
         kopie.Get_Artikel(nr)
         Assert.False(kopie.bAktiv.Value)
