@@ -534,7 +534,6 @@ Public Class clsKB
         sqlconn.Open()
         Dim da As New SqlClient.SqlDataAdapter(sql_str, sqlconn)
         da.SelectCommand.Parameters.AddWithValue("@bankrat", If(bankrat, ""))
-        Dim dt As New DataTable
         da.Fill(Anspruchsgruppe)
         sqlconn.Close()
     End Function
@@ -556,7 +555,6 @@ Public Class clsKB
         sqlconn.Open()
         Dim da As New SqlClient.SqlDataAdapter(sql_str, sqlconn)
         da.SelectCommand.Parameters.AddWithValue("@bankrat", If(bankrat, ""))
-        Dim dt As New DataTable
         da.Fill(Themengruppe)
         sqlconn.Close()
     End Function

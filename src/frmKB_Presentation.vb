@@ -631,10 +631,10 @@ Public Class frmKB_Presentation
 
         ' The window state is saved before the report and restored after it, so the form returns
         ' in the state it had.
-        Dim fstate As Integer = CInt(Me.WindowState)
+        Dim fstate As FormWindowState = Me.WindowState
 
         Show_Report(False)
-        Me.WindowState = CType(fstate, FormWindowState)
+        Me.WindowState = fstate
         Me.ResumeLayout()
 
     End Sub

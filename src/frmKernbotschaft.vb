@@ -261,7 +261,6 @@ Public Class frmKernbotschaft
 
     Private Sub dtPicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtGueltigBis.Leave, dtGueltigAb.Leave
         Dim MyDtPicker As DateTimePicker = CType(sender, DateTimePicker)
-        Dim kontrollname As String = MyDtPicker.Name
 
         Check_Datum(kb.iArtikelnr.Value, MyDtPicker.Value, MyDtPicker.Name)
     End Sub
@@ -391,9 +390,9 @@ Public Class frmKernbotschaft
 
 
             ' allgemein
-            txtTitel.Text = kb.sBezeichnung.Value.ToString
-            txtBeschreibung.Text = kb.sBeschreibung.Value.ToString
-            txtSuchbegriffe.Text = kb.sSuchbegriffe.Value.ToString
+            txtTitel.Text = kb.sBezeichnung.Value
+            txtBeschreibung.Text = kb.sBeschreibung.Value
+            txtSuchbegriffe.Text = kb.sSuchbegriffe.Value
             dtGueltigAb.Value = kb.daGueltig_ab.Value
             dtGueltigBis.Value = kb.daGueltig_bis.Value
             cbAktiv.Checked = kb.bAktiv.Value
@@ -401,7 +400,7 @@ Public Class frmKernbotschaft
             txtErstellt_am.Text = kb.daErstellt_am.ToString
             ' read only fields
             txtMutiert_am.Text = kb.daMutiert_am.ToString
-            txtMutierer.Text = kb.MutiererText.ToString
+            txtMutierer.Text = kb.MutiererText
             txtArtikel.Text = kb.sArtikel.ToString
             rbaktiveBotschaft.Checked = kb.bAktiv_Reaktiv.Value
             rbReaktiveBotschaft.Checked = Not kb.bAktiv_Reaktiv.Value
