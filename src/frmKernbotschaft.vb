@@ -1,6 +1,6 @@
 
 ''' <summary>
-''' Edits one core message and its links to senders, stakeholder groups and topic groups. The list
+''' Edits one key message and its links to senders, stakeholder groups and topic groups. The list
 ''' boxes are rebuilt from kb at load, so each item's text is a master row's Bezeichnung, and
 ''' Save_data maps checks back by that text.
 ''' </summary>

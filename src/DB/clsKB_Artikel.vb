@@ -9,7 +9,7 @@ Imports Microsoft.VisualBasic
 Namespace db
 
     ''' <summary>
-    ''' Holds one knowledge-base article and moves it to and from SQL Server through the
+    ''' Holds one key-message article and moves it to and from SQL Server through the
     ''' pr_KB_Artikel stored procedures. Connection, transaction, error code and row count come from
     ''' the base class. Every method either succeeds or throws; none returns False.
     ''' </summary>
