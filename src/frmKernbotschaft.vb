@@ -1,6 +1,6 @@
 
 ''' <summary>
-''' Edits one core message and its links to senders, stakeholder groups and topic groups. The list
+''' Edits one key message and its links to senders, stakeholder groups and topic groups. The list
 ''' boxes are rebuilt from kb at load, so each item's text is a master row's Bezeichnung, and
 ''' Save_data maps checks back by that text.
 ''' </summary>
@@ -100,7 +100,7 @@ Public Class frmKernbotschaft
         clbAnspruchsgruppe.Items.Clear()
         For Each row_anspruchsgruppe In kb.Anspruchsgruppe.Rows
             datensatz_vorhanden = False
-            For Each row_artikel_anspruchsgruppe In kb.Anspuchgruppe_Artikel.Rows
+            For Each row_artikel_anspruchsgruppe In kb.Anspruchsgruppe_Artikel.Rows
                 If row_artikel_anspruchsgruppe("anspruchgruppenr") = row_anspruchsgruppe("anspruchgruppenr") Then
                     datensatz_vorhanden = True
                     Exit For
@@ -261,7 +261,6 @@ Public Class frmKernbotschaft
 
     Private Sub dtPicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtGueltigBis.Leave, dtGueltigAb.Leave
         Dim MyDtPicker As DateTimePicker = CType(sender, DateTimePicker)
-        Dim kontrollname As String = MyDtPicker.Name
 
         Check_Datum(kb.iArtikelnr.Value, MyDtPicker.Value, MyDtPicker.Name)
     End Sub
@@ -391,9 +390,9 @@ Public Class frmKernbotschaft
 
 
             ' allgemein
-            txtTitel.Text = kb.sBezeichnung.Value.ToString
-            txtBeschreibung.Text = kb.sBeschreibung.Value.ToString
-            txtSuchbegriffe.Text = kb.sSuchbegriffe.Value.ToString
+            txtTitel.Text = kb.sBezeichnung.Value
+            txtBeschreibung.Text = kb.sBeschreibung.Value
+            txtSuchbegriffe.Text = kb.sSuchbegriffe.Value
             dtGueltigAb.Value = kb.daGueltig_ab.Value
             dtGueltigBis.Value = kb.daGueltig_bis.Value
             cbAktiv.Checked = kb.bAktiv.Value
@@ -401,7 +400,7 @@ Public Class frmKernbotschaft
             txtErstellt_am.Text = kb.daErstellt_am.ToString
             ' read only fields
             txtMutiert_am.Text = kb.daMutiert_am.ToString
-            txtMutierer.Text = kb.MutiererText.ToString
+            txtMutierer.Text = kb.MutiererText
             txtArtikel.Text = kb.sArtikel.ToString
             rbaktiveBotschaft.Checked = kb.bAktiv_Reaktiv.Value
             rbReaktiveBotschaft.Checked = Not kb.bAktiv_Reaktiv.Value
@@ -503,7 +502,7 @@ Public Class frmKernbotschaft
             If clbAnspruchsgruppe.GetItemChecked(i) Then
                 Dim datensatz_ist_schon_vorhanden As Boolean = False
                 ' datensatzvorhanden prüfen
-                For Each rowArtikelanspruchsgruppe As DataRow In kb.Anspuchgruppe_Artikel.Rows
+                For Each rowArtikelanspruchsgruppe As DataRow In kb.Anspruchsgruppe_Artikel.Rows
                     If rowArtikelanspruchsgruppe("Bezeichnung") = clbAnspruchsgruppe.Items(i) Then
                         kb.Update_Beziehungen(Artikelnr, rowArtikelanspruchsgruppe("Anspruchgruppenr"), 1, Globals.clsmitarbeiter.iMitarbeiternr.Value, 2)
                         datensatz_ist_schon_vorhanden = True
@@ -524,7 +523,7 @@ Public Class frmKernbotschaft
 
         For i = 0 To clbAnspruchsgruppe.Items.Count - 1
             If Not clbAnspruchsgruppe.GetItemChecked(i) Then
-                For Each rowArtikelanspruchsgruppe As DataRow In kb.Anspuchgruppe_Artikel.Rows
+                For Each rowArtikelanspruchsgruppe As DataRow In kb.Anspruchsgruppe_Artikel.Rows
                     If rowArtikelanspruchsgruppe("Bezeichnung") = clbAnspruchsgruppe.Items(i) Then
                         kb.Update_Beziehungen(Artikelnr, rowArtikelanspruchsgruppe("Anspruchgruppenr"), 0, Globals.clsmitarbeiter.iMitarbeiternr.Value, 2)
                     End If
