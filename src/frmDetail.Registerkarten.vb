@@ -11,7 +11,7 @@ Partial Public Class frmDetail
 
 
         Call AddChanges(Me)
-        PnlLANDADOREditor.Dock = DockStyle.Fill
+        PnlSHUEditor.Dock = DockStyle.Fill
 
         ThemaPerson1.ConnectionString = Globals.sConnectionString
         ThemaPerson1.Mitarbeiternr = clsmitarbeiter.iMitarbeiternr.Value
@@ -144,9 +144,9 @@ Partial Public Class frmDetail
         'Panels und Textfelder konfigurieren
         pnlUebersicht.Visible = False
         PnlAll.Visible = False
-        PnlLANDADOREditor.Dock = DockStyle.Fill
-        LandadorEditorEntwicklung.Visible = True
-        PnlLANDADOREditor.Visible = True
+        PnlSHUEditor.Dock = DockStyle.Fill
+        ShuEditorEntwicklung.Visible = True
+        PnlSHUEditor.Visible = True
 
         'Themaentwicklung aktualisieren
         ThemaEntwicklung.Get_ThemaEntwicklung(TreeEntwicklung.SelectedNode.Tag)
@@ -157,8 +157,8 @@ Partial Public Class frmDetail
         ThemaEntwicklung.Get_Dokument(rtffilename)
 
         'Editor füllen
-        LandadorEditorEntwicklung.Document = rtffilename
-        LandadorEditorEntwicklung.set_Dokument()
+        ShuEditorEntwicklung.Document = rtffilename
+        ShuEditorEntwicklung.set_Dokument()
 
         'Zuweisung neu laden
         Entwicklungstext_Changed = False
@@ -167,12 +167,12 @@ Partial Public Class frmDetail
         Entwicklungsdokumente.Doktype = 3
     End Sub
 
-    Private Sub LandadorEditorEntwicklung_RTFText_Changed() Handles LandadorEditorEntwicklung.RTFText_Changed
+    Private Sub ShuEditorEntwicklung_RTFText_Changed() Handles ShuEditorEntwicklung.RTFText_Changed
         Entwicklungstext_Changed = True
     End Sub
 
-    Private Sub LandadorEditorEntwicklung_SaveExtended_Clicked(ByVal filename As String, ByVal rtftext As String) Handles LandadorEditorEntwicklung.SaveExtended_Clicked
-        ThemaEntwicklung.sRTFText = LandadorEditorEntwicklung.Document
+    Private Sub ShuEditorEntwicklung_SaveExtended_Clicked(ByVal filename As String, ByVal rtftext As String) Handles ShuEditorEntwicklung.SaveExtended_Clicked
+        ThemaEntwicklung.sRTFText = ShuEditorEntwicklung.Document
         ThemaEntwicklung.Save_Dokument(filename)
         ThemaEntwicklung.Save_freitext(ThemaEntwicklung.iThemaEntwicklungNr.Value, rtftext, 1, Aktuelles_Thema)
         ' The flag is cleared only after both the document and the free text were saved.
@@ -185,8 +185,8 @@ Partial Public Class frmDetail
         pnlUebersicht.Visible = True
         pnlUebersicht.Dock = DockStyle.Fill
         PnlAll.Visible = False
-        LandadorEditorEntwicklung.Visible = False
-        PnlLANDADOREditor.Visible = False
+        ShuEditorEntwicklung.Visible = False
+        PnlSHUEditor.Visible = False
         pnlUebersicht.Dock = DockStyle.Fill
         pnlUebersicht.Controls.Clear()
         Dim ol = 0
@@ -232,8 +232,8 @@ Partial Public Class frmDetail
     End Sub
     Private Sub AllesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AllesToolStripMenuItem.Click
         pnlUebersicht.Visible = False
-        LandadorEditorEntwicklung.Visible = False
-        PnlLANDADOREditor.Visible = False
+        ShuEditorEntwicklung.Visible = False
+        PnlSHUEditor.Visible = False
         PnlAll.Visible = True
 
 

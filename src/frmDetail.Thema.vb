@@ -42,9 +42,6 @@ Partial Public Class frmDetail
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
         ' Fügen Sie eine Initialisierung nach dem InitializeComponent()-Aufruf hinzu.
-        ' The code works on the editor and panel that InitializeComponent creates under the SHU names.
-        LandadorEditorEntwicklung = ShuEditorEntwicklung
-        PnlLANDADOREditor = PnlSHUEditor
         Aktuelles_Thema = themenr
     End Sub
 #End Region

@@ -28,8 +28,6 @@ Partial Public Class frmDetail
     'Wird vom Windows Form-Designer benötigt.
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents LandadorEditorEntwicklung As RTFEditor.SHURTFEditor
-    Friend WithEvents PnlLANDADOREditor As System.Windows.Forms.Panel
     Friend WithEvents AnzeigenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NeuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LöschenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
