@@ -42,7 +42,7 @@ Partial Public Class frmDetail
             TabControlKommunikation.TabPages.Add(dr("Bezeichnung"))
             Dim ucKAuspraegung As New KommAuspraegung.Kommunikationsauspraegung
             ucKAuspraegung.KommunikationAuspraegungnr = dr("KommunikationAuspraegungNr")
-            ucKAuspraegung.Kommunkationnr = dr("Kommunikationnr")
+            ucKAuspraegung.Kommunikationnr = dr("Kommunikationnr")
             ucKAuspraegung.ConnectionString = sConnectionString
             ucKAuspraegung.TempFilePath = clsapplication.sTmp_filepath.Value
             ucKAuspraegung.Mitarbeiternr = clsmitarbeiter.iMitarbeiternr.Value

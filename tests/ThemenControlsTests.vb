@@ -123,7 +123,7 @@ Public Class ThemenControlsTests
     Private Function Variante(ByVal nr As Integer, ByVal kommunikationnr As Integer) As KommAuspraegung.Kommunikationsauspraegung
         Dim ucKAuspraegung As New KommAuspraegung.Kommunikationsauspraegung
         ucKAuspraegung.KommunikationAuspraegungnr = nr
-        ucKAuspraegung.Kommunkationnr = kommunikationnr
+        ucKAuspraegung.Kommunikationnr = kommunikationnr
         ucKAuspraegung.ConnectionString = Globals.sConnectionString
         ucKAuspraegung.TempFilePath = Globals.clsapplication.sTmp_filepath.Value
         ucKAuspraegung.Mitarbeiternr = Globals.clsmitarbeiter.iMitarbeiternr.Value

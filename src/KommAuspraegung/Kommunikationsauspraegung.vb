@@ -16,7 +16,7 @@ Public Class Kommunikationsauspraegung
     Private Auspraegung As New DB.Auspraegung
 
     Public Property KommunikationAuspraegungnr As Integer
-    Public Property Kommunkationnr As Integer
+    Public Property Kommunikationnr As Integer
     Public Property ConnectionString As String
     Public Property TempFilePath As String
     Public Property Mitarbeiternr As Integer
@@ -100,7 +100,7 @@ Public Class Kommunikationsauspraegung
         Ausfuehren(sql_cmd, ConnectionString)
 
         Dim Kommunikation As New DB.Kommunikation
-        Kommunikation.Get_Kommunikation(Kommunkationnr)
+        Kommunikation.Get_Kommunikation(Kommunikationnr)
         sql_cmd = New SqlCommand("sp_update_freitext")
         sql_cmd.Parameters.Add("@Keyvalue", SqlDbType.Int, 4).Value = KommunikationAuspraegungnr
         sql_cmd.Parameters.Add("@text", SqlDbType.VarChar, 4096).Value = Strings.Left(rtftext, 4096)
