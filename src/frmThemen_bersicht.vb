@@ -96,7 +96,7 @@ Public Class frmThemenübersicht
     End Sub
 
 
-    Private Sub C1Dokumente_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles C1Themen.MouseDown
+    Private Sub C1Themen_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles C1Themen.MouseDown
         ' Makes the row under the mouse current before the details and the context menu act on it.
         C1Themen.Bookmark = C1Themen.RowContaining(e.Y)
         Refresh_Details()
