@@ -238,10 +238,10 @@ Partial Public Class frmDetail
             .ShowProgressForm = True
             .UseGridColors = True
             .RepeatColumnHeaders = True
-            .VarRowHeight = CType(0, C1.Win.C1TrueDBGrid.PrintInfo.RowHeightEnum)
-            .WrapText = CType(1, C1.Win.C1TrueDBGrid.PrintInfo.WrapTextEnum)
-            .PageBreak = CType(3, C1.Win.C1TrueDBGrid.PrintInfo.PageBreaksEnum)
-            .FillAreaWidth = CType(1, C1.Win.C1TrueDBGrid.PrintInfo.FillEmptyEnum)
+            .VarRowHeight = C1.Win.C1TrueDBGrid.PrintInfo.RowHeightEnum.StretchToFit
+            .WrapText = C1.Win.C1TrueDBGrid.PrintInfo.WrapTextEnum.Wrap
+            .PageBreak = C1.Win.C1TrueDBGrid.PrintInfo.PageBreaksEnum.FitIntoArea
+            .FillAreaWidth = C1.Win.C1TrueDBGrid.PrintInfo.FillEmptyEnum.ExtendAll
             .PrintPreview()
         End With
     End Sub
