@@ -372,7 +372,7 @@ Partial Public Class frmDetail
             If clbNebenkategorien.GetItemChecked(i) Then
                 For Each rw As DataRow In Kategoriedaten.Rows
                     If rw("Bezeichnung") = clbNebenkategorien.Items(i) Then
-                        Kategorien.Update_Nebenkategorie(rw("Kategorienr"), Aktuelles_Thema, 1, CInt(Globals.clsmitarbeiter.iMitarbeiternr.Value))
+                        Kategorien.Update_Nebenkategorie(rw("Kategorienr"), Aktuelles_Thema, 1, Globals.clsmitarbeiter.iMitarbeiternr.Value)
                     End If
                 Next
             End If
@@ -381,7 +381,7 @@ Partial Public Class frmDetail
             If Not clbNebenkategorien.GetItemChecked(i) Then
                 For Each rw In Nebenkategoriedaten.Rows
                     If rw("Bezeichnung") = clbNebenkategorien.Items(i) Then
-                        Kategorien.Update_Nebenkategorie(rw("Kategorienr"), Aktuelles_Thema, 0, CInt(Globals.clsmitarbeiter.iMitarbeiternr.Value))
+                        Kategorien.Update_Nebenkategorie(rw("Kategorienr"), Aktuelles_Thema, 0, Globals.clsmitarbeiter.iMitarbeiternr.Value)
                     End If
                 Next
             End If
