@@ -288,15 +288,14 @@ Partial Public Class frmDetail
         If SaveFileDialog1.ShowDialog() <> DialogResult.OK OrElse SaveFileDialog1.FileName = "" Then
             Return
         End If
-        Dim p, Localtype As String
+        Dim p As String
         Dim fileWriter As System.IO.StreamWriter = Nothing
 
         p = System.IO.Path.GetExtension(SaveFileDialog1.FileName)
         p = p.ToUpper
-        Localtype = p
         ' ToUpper makes the check case-insensitive. Only .rtf keeps the formatting; every other
         ' extension, .htm included, gets plain text.
-        Select Case Localtype
+        Select Case p
             Case ".RTF"
                 rtbDoc.SaveFile(SaveFileDialog1.FileName, RichTextBoxStreamType.RichText)
             Case Else                                               'Auch default
@@ -545,7 +544,6 @@ Partial Public Class frmDetail
             ' the strikeout above.
             If C1Pendenzen.Columns("PendenzStatusNr").CellValue(e.Row) < 3 Then
                 If C1Pendenzen.Columns("Termin").CellValue(e.Row) < Now Then
-                    Dim f As Font = e.CellStyle.Font
                     e.CellStyle.ForeColor = Color.Red
                 End If
 

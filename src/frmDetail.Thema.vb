@@ -173,7 +173,6 @@ Partial Public Class frmDetail
     Private Sub dtPicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtGueltigAb.Leave, dtGueltigBis.Leave
         Dim DT As DateTimePicker
         DT = CType(sender, DateTimePicker)
-        Dim TX As String = DT.Name
         Check_Datum(thema.iThemanNr.Value, DT.Value, DT.Name)
     End Sub
 
