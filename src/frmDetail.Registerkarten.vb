@@ -385,7 +385,7 @@ Partial Public Class frmDetail
 
 #End Region
 
-#Region "#Journal"
+#Region "Journal"
     Private Sub Refresh_Journal()
         Dim dt As New DataTable
         dt = thema.Get_Journal()

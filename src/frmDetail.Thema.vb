@@ -36,7 +36,7 @@ Partial Public Class frmDetail
     Dim Pendenz As New QUAVAREL.VV.Vertrag.clsPendenz
     Dim data As New DataTable
 
-#Region "Msftgenerated"
+#Region "Konstruktor"
     Public Sub New(ByVal themenr As Integer)
 
         ' Dieser Aufruf ist für den Designer erforderlich.
