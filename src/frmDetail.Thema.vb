@@ -36,15 +36,12 @@ Partial Public Class frmDetail
     Dim Pendenz As New QUAVAREL.VV.Vertrag.clsPendenz
     Dim data As New DataTable
 
-#Region "Msftgenerated"
+#Region "Konstruktor"
     Public Sub New(ByVal themenr As Integer)
 
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
         ' Fügen Sie eine Initialisierung nach dem InitializeComponent()-Aufruf hinzu.
-        ' The code works on the editor and panel that InitializeComponent creates under the SHU names.
-        LandadorEditorEntwicklung = ShuEditorEntwicklung
-        PnlLANDADOREditor = PnlSHUEditor
         Aktuelles_Thema = themenr
     End Sub
 #End Region
@@ -176,7 +173,6 @@ Partial Public Class frmDetail
     Private Sub dtPicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtGueltigAb.Leave, dtGueltigBis.Leave
         Dim DT As DateTimePicker
         DT = CType(sender, DateTimePicker)
-        Dim TX As String = DT.Name
         Check_Datum(thema.iThemanNr.Value, DT.Value, DT.Name)
     End Sub
 
@@ -375,7 +371,7 @@ Partial Public Class frmDetail
             If clbNebenkategorien.GetItemChecked(i) Then
                 For Each rw As DataRow In Kategoriedaten.Rows
                     If rw("Bezeichnung") = clbNebenkategorien.Items(i) Then
-                        Kategorien.Update_Nebenkategorie(rw("Kategorienr"), Aktuelles_Thema, 1, CInt(Globals.clsmitarbeiter.iMitarbeiternr.Value))
+                        Kategorien.Update_Nebenkategorie(rw("Kategorienr"), Aktuelles_Thema, 1, Globals.clsmitarbeiter.iMitarbeiternr.Value)
                     End If
                 Next
             End If
@@ -384,7 +380,7 @@ Partial Public Class frmDetail
             If Not clbNebenkategorien.GetItemChecked(i) Then
                 For Each rw In Nebenkategoriedaten.Rows
                     If rw("Bezeichnung") = clbNebenkategorien.Items(i) Then
-                        Kategorien.Update_Nebenkategorie(rw("Kategorienr"), Aktuelles_Thema, 0, CInt(Globals.clsmitarbeiter.iMitarbeiternr.Value))
+                        Kategorien.Update_Nebenkategorie(rw("Kategorienr"), Aktuelles_Thema, 0, Globals.clsmitarbeiter.iMitarbeiternr.Value)
                     End If
                 Next
             End If
