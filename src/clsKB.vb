@@ -7,7 +7,7 @@ Public Class clsKB
     Public absender As New DataTable
     Public Themengruppe As New DataTable
     Public Anspruchsgruppe As New DataTable
-    Public ROlle As New DataTable
+    Public Rolle As New DataTable
 
     Public Absender_Artikel As DataTable
     Public Anspruchsgruppe_Artikel As DataTable
@@ -230,7 +230,7 @@ Public Class clsKB
         Themengruppe = stammdaten.Get_Stammdaten("KB_Themengruppe", "Beschreibung")
         Parameter = stammdaten.Get_Stammdaten("KB_Parameter", "Bezeichnung")
 
-        ROlle = stammdaten.Get_Stammdaten("Rolle", "Bezeichnung")
+        Rolle = stammdaten.Get_Stammdaten("Rolle", "Bezeichnung")
 
     End Function
 

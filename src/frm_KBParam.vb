@@ -55,7 +55,7 @@ Public Class frm_KBParam
     Private Sub frm_KBParam_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim row As DataRow
         kb.Get_Stammdaten()
-        For Each row In kb.ROlle.Rows
+        For Each row In kb.Rolle.Rows
             ' Only active roles are listed, but the lookup on selection scans all role rows.
             If row("Aktiv") = True Then
                 LBRolle.Items.Add(row("Bezeichnung"))
@@ -95,7 +95,7 @@ Public Class frm_KBParam
         Dim i As Integer
         Dim k As Integer
         Try
-            For Each rollerow In kb.ROlle.Rows
+            For Each rollerow In kb.Rolle.Rows
                 ' Roles are matched by name, and the loop does not stop at the first hit, so with
                 ' duplicate names the last matching row decides RolleNr and the ticks.
                 If rollerow("Bezeichnung") = LBRolle.SelectedItem Then
