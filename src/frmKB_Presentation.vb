@@ -81,8 +81,7 @@ Public Class frmKB_Presentation
                 tile.Height = layout.TileAbsender_Height
                 tile.Width = layout.TileAbsender_Width
 
-                Dim fontfamily = tile.Font.FontFamily
-                tile.Font = New Font(fontfamily, layout.TileAbsender_Fontsize)
+                tile.Font = New Font(tile.Font.FontFamily, layout.TileAbsender_Fontsize)
                 tile.ForeColor = layout.TileAbsender_Fontcolor
                 tile.SelectionColor = layout.TileAbsender_SelectionColor
                 TileFlowStackAbsender.Controls.Add(tile)
@@ -90,8 +89,7 @@ Public Class frmKB_Presentation
 
             End If
         Next
-        Dim fontfamily1 = tilePanelApps.Font.FontFamily
-        tilePanelApps.Font = New Font(fontfamily1, layout.TileAbsender_Header_FontSize)
+        tilePanelApps.Font = New Font(tilePanelApps.Font.FontFamily, layout.TileAbsender_Header_FontSize)
         tilePanelApps.ForeColor = layout.TileAbsender_Header_FontColor
 
         Anzahl_Applications = 0
@@ -114,8 +112,7 @@ Public Class frmKB_Presentation
             tile.BackColorTo = layout.TileAnspruchgruppe_Background_To
             tile.Height = layout.TileAnspruchgruppe_Height
             tile.Width = layout.TileAnspruchgruppe_Width
-            Dim fontfamily = tile.Font.FontFamily
-            tile.Font = New Font(fontfamily, layout.TileAnspruchgruppe_Fontsize)
+            tile.Font = New Font(tile.Font.FontFamily, layout.TileAnspruchgruppe_Fontsize)
             tile.ForeColor = layout.TileAnspruchgruppe_Fontcolor
 
             tile.SelectionColor = layout.TileAnspruchgruppe_SelectionColor
@@ -123,8 +120,7 @@ Public Class frmKB_Presentation
             AddHandler tile.Click, AddressOf TileNewClick
 
         Next
-        Dim fontfamily2 = TileFlowLayoutAnspruchsgruppe.Font.FontFamily
-        StackPanelItem1.Font = New Font(fontfamily2, layout.TileAnspruchgruppe_Header_FontSize)
+        StackPanelItem1.Font = New Font(TileFlowLayoutAnspruchsgruppe.Font.FontFamily, layout.TileAnspruchgruppe_Header_FontSize)
         StackPanelItem1.ForeColor = layout.TileAnspruchgruppe_Header_FontColor
 
 
@@ -140,8 +136,7 @@ Public Class frmKB_Presentation
                 tile.BackColorTo = layout.TileThemenGruppe_Background_To
                 tile.Height = layout.TileThemenGruppe_Height
                 tile.Width = layout.TileThemenGruppe_Width
-                Dim fontfamily = tile.Font.FontFamily
-                tile.Font = New Font(fontfamily, layout.TileThemenGruppe_Fontsize)
+                tile.Font = New Font(tile.Font.FontFamily, layout.TileThemenGruppe_Fontsize)
                 tile.ForeColor = layout.TileThemenGruppe_Fontcolor
 
                 tile.SelectionColor = layout.TileThemenGruppe_SelectionColor
@@ -149,60 +144,51 @@ Public Class frmKB_Presentation
                 AddHandler tile.Click, AddressOf TileNewClick
             End If
         Next
-        Dim fontfamily10 = TileFlowLayoutThemengruppe.Font.FontFamily
-        StackPanelItem2.Font = New Font(fontfamily10, layout.TileThemenGruppe_Header_FontSize)
+        StackPanelItem2.Font = New Font(TileFlowLayoutThemengruppe.Font.FontFamily, layout.TileThemenGruppe_Header_FontSize)
         StackPanelItem2.ForeColor = layout.TileThemenGruppe_Header_FontColor
 
-        Dim fontfamily3 = TileFlowLayoutPanel1.Font.FontFamily
-        StackPanelItem3.Font = New Font(fontfamily3, layout.TileExport_Header_Fontsize)
+        StackPanelItem3.Font = New Font(TileFlowLayoutPanel1.Font.FontFamily, layout.TileExport_Header_Fontsize)
         StackPanelItem3.ForeColor = layout.TileExport_Header_Fontcolor
 
-        Dim fontfamily4 = TileFlowLayoutPanel1.Font.FontFamily
-        StackPanelItem4.Font = New Font(fontfamily4, layout.TileExport_Header_Fontsize)
+        StackPanelItem4.Font = New Font(TileFlowLayoutPanel1.Font.FontFamily, layout.TileExport_Header_Fontsize)
         StackPanelItem4.ForeColor = layout.TileExport_Header_Fontcolor
 
         TileReport.BackColorFrom = layout.TileExport_Background_From
         TileReport.BackColorTo = layout.TileExport_Background_To
         TileReport.Height = layout.TileExport_Height
         TileReport.Width = layout.TileExport_Width
-        Dim fontfamily31 = TileReport.Font.FontFamily
-        TileReport.Font = New Font(fontfamily31, layout.TileExport_Fontsize)
+        TileReport.Font = New Font(TileReport.Font.FontFamily, layout.TileExport_Fontsize)
         TileReport.ForeColor = layout.TileExport_FontColor
 
         TileExcel.BackColorFrom = layout.TileExport_Background_From
         TileExcel.BackColorTo = layout.TileExport_Background_To
         TileExcel.Height = layout.TileExport_Height
         TileExcel.Width = layout.TileExport_Width
-        Dim fontfamily32 = TileExcel.Font.FontFamily
-        TileExcel.Font = New Font(fontfamily32, layout.TileExport_Fontsize)
+        TileExcel.Font = New Font(TileExcel.Font.FontFamily, layout.TileExport_Fontsize)
         TileExcel.ForeColor = layout.TileExport_FontColor
 
-        Dim fontfamily5 = TileFlowLayoutPanel2.Font.FontFamily
-        StackPanelItem5.Font = New Font(fontfamily5, layout.TileSelection_Header_Fontsize)
+        StackPanelItem5.Font = New Font(TileFlowLayoutPanel2.Font.FontFamily, layout.TileSelection_Header_Fontsize)
         StackPanelItem5.ForeColor = layout.TileSelection_Header_Fontcolor
 
         TextImageTile1.BackColorFrom = layout.TileSelection_Background_From
         TextImageTile1.BackColorTo = layout.TileSelection_Background_To
         TextImageTile1.Height = layout.TileSelection_Height
         TextImageTile1.Width = layout.TileSelection_Width
-        Dim fontfamily6 = TextImageTile1.Font.FontFamily
-        TextImageTile1.Font = New Font(fontfamily6, layout.TileSelection_Fontsize)
+        TextImageTile1.Font = New Font(TextImageTile1.Font.FontFamily, layout.TileSelection_Fontsize)
         TextImageTile1.ForeColor = layout.TileSelection_FontColor
 
         TextImageTile2.BackColorFrom = layout.TileSelection_Background_From
         TextImageTile2.BackColorTo = layout.TileSelection_Background_To
         TextImageTile2.Height = layout.TileSelection_Height
         TextImageTile2.Width = layout.TileSelection_Width
-        Dim fontfamily7 = TextImageTile2.Font.FontFamily
-        TextImageTile2.Font = New Font(fontfamily7, layout.TileSelection_Fontsize)
+        TextImageTile2.Font = New Font(TextImageTile2.Font.FontFamily, layout.TileSelection_Fontsize)
         TextImageTile2.ForeColor = layout.TileSelection_FontColor
 
         TileNurAktiv.BackColorFrom = layout.TileAktiv_Background_From
         TileNurAktiv.BackColorTo = layout.TileAktiv_Background_To
         TileNurAktiv.Height = layout.TileAktiv_Height
         TileNurAktiv.Width = layout.TileAktiv_Width
-        Dim fontfamily8 = TileNurAktiv.Font.FontFamily
-        TileNurAktiv.Font = New Font(fontfamily8, layout.TileAktiv_Fontsize)
+        TileNurAktiv.Font = New Font(TileNurAktiv.Font.FontFamily, layout.TileAktiv_Fontsize)
         TileNurAktiv.ForeColor = layout.TileAktiv_FontColor
 
         TileNurAktiv.Description = layout.TileAktiv_Text
@@ -212,8 +198,7 @@ Public Class frmKB_Presentation
         TileReaktiveBotschaften.BackColorTo = layout.TileReaktiv_Background_To
         TileReaktiveBotschaften.Height = layout.TileReaktiv_Height
         TileReaktiveBotschaften.Width = layout.TileReaktiv_Width
-        Dim fontfamily9 = TileReaktiveBotschaften.Font.FontFamily
-        TileReaktiveBotschaften.Font = New Font(fontfamily9, layout.TileReaktiv_Fontsize)
+        TileReaktiveBotschaften.Font = New Font(TileReaktiveBotschaften.Font.FontFamily, layout.TileReaktiv_Fontsize)
         TileReaktiveBotschaften.ForeColor = layout.TileReaktiv_FontColor
 
         TileReaktiveBotschaften.Description = layout.TileReaktiv_Text
@@ -223,8 +208,7 @@ Public Class frmKB_Presentation
         TileHelp.BackColorTo = layout.TileHelp_Background_To
         TileHelp.Height = layout.TileHelp_Height
         TileHelp.Width = layout.TileHelp_Width
-        Dim fontfamily11 = TileHelp.Font.FontFamily
-        TileHelp.Font = New Font(fontfamily11, layout.TileHelp_Fontsize)
+        TileHelp.Font = New Font(TileHelp.Font.FontFamily, layout.TileHelp_Fontsize)
         TileHelp.ForeColor = layout.TileHelp_FontColor
 
         TileHelp.Description = layout.TileHelp_Text
